@@ -51,6 +51,9 @@ Public Class frmCompletedProject
             table.Locale = CultureInfo.InvariantCulture
             dataAdapter.Fill(table)
             bindingSource1.DataSource = table
+            ' The grid makes the new table's columns only when its data source is set again.
+            dgvProjectTasks.DataSource = Nothing
+            dgvProjectTasks.DataSource = bindingSource1
 
             If table.Rows.Count > 0 Then
                 ' The empty-list label sits over the grid and is shown only when the project has
@@ -96,6 +99,9 @@ Public Class frmCompletedProject
             table.Locale = CultureInfo.InvariantCulture
             dataAdapterNotes.Fill(table)
             bindingSource2.DataSource = table
+            ' The grid makes the new table's columns only when its data source is set again.
+            dgvDiary.DataSource = Nothing
+            dgvDiary.DataSource = bindingSource2
 
         End Using
     End Sub
@@ -119,6 +125,9 @@ Public Class frmCompletedProject
             table.Locale = CultureInfo.InvariantCulture
             dataAdapterListItems.Fill(table)
             bindingSource3.DataSource = table
+            ' The grid makes the new table's columns only when its data source is set again.
+            dgvList.DataSource = Nothing
+            dgvList.DataSource = bindingSource3
         End Using
     End Sub
     Private Sub sSetProjectTaskParameterVariables(ByVal pProjectId As Double)

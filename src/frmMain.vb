@@ -1069,6 +1069,9 @@ Public Class frmMain
             ' Fill the DataTable.
             dataAdapter.Fill(table)
             bindingSource1.DataSource = table
+            ' The grid makes the new table's columns only when its data source is set again.
+            dgvToDo.DataSource = Nothing
+            dgvToDo.DataSource = bindingSource1
 
             ' An empty result shows the placeholder label and disables both buttons, since no row
             ' will be entered to enable them.
@@ -1104,6 +1107,9 @@ Public Class frmMain
             ' Fill the DataTable.
             ProjectDataAdapter.Fill(table)
             ProjectBindingSource.DataSource = table
+            ' The grid makes the new table's columns only when its data source is set again.
+            dgvProjects.DataSource = Nothing
+            dgvProjects.DataSource = ProjectBindingSource
 
             ' With no projects, the label shows and both project buttons are disabled.
             If table.Rows.Count <= 0 Then ' no rows to show
@@ -1219,6 +1225,7 @@ Public Class frmMain
         If My.Settings.gblnPurchased = False And My.Settings.gblnTrialEnded = True Then
            
             Me.Dispose()
+            Exit Sub
 
         End If
 

@@ -348,6 +348,9 @@ Public Class frmProjectExecution
             table.Locale = System.Globalization.CultureInfo.InvariantCulture
             dataAdapter.Fill(table)
             bindingSource1.DataSource = table
+            ' The grid makes the new table's columns only when its data source is set again.
+            dgvProjectTasks.DataSource = Nothing
+            dgvProjectTasks.DataSource = bindingSource1
             ' With no tasks, the action buttons are disabled and the placeholder label is shown
             ' over the grid.
             If table.Rows.Count <= 0 Then
@@ -626,6 +629,9 @@ Public Class frmProjectExecution
             table.Locale = System.Globalization.CultureInfo.InvariantCulture
             dataAdapterNotes.Fill(table)
             bindingSource2.DataSource = table
+            ' The grid makes the new table's columns only when its data source is set again.
+            dgvDiary.DataSource = Nothing
+            dgvDiary.DataSource = bindingSource2
             ' Edit and Delete are usable only when the selected task has notes.
             If table.Rows.Count <= 0 Then
                 btnEdit.Enabled = False
@@ -812,6 +818,9 @@ Public Class frmProjectExecution
             table.Locale = System.Globalization.CultureInfo.InvariantCulture
             dataAdapterListItems.Fill(table)
             bindingSource3.DataSource = table
+            ' The grid makes the new table's columns only when its data source is set again.
+            dgvList.DataSource = Nothing
+            dgvList.DataSource = bindingSource3
             If table.Rows.Count <= 0 Then
                 btnEditListItem.Enabled = False
                 btnDeleteListItem.Enabled = False

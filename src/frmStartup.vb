@@ -57,7 +57,7 @@ Public Class frmStartup
         Dim i As Integer
         Dim lngCompareKey As Long
 
-        intDay = Day(Today)
+        intDay = DateAndTime.Day(Today)
         intMonth = Month(Today)
         intYear = Year(Today)
         datTrialStar = Today()
@@ -74,7 +74,7 @@ Public Class frmStartup
             End If
 
             datTrialStar = DateAdd(DateInterval.Day, -1, datTrialStar)
-            intDay = Day(datTrialStar)
+            intDay = DateAndTime.Day(datTrialStar)
             intMonth = Month(datTrialStar)
             intYear = Year(datTrialStar)
         Next

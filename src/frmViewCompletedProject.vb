@@ -80,6 +80,9 @@ Public Class frmViewCompletedProject
             ProjectDataAdapter.Fill(ProjectDataTable)
             ' Set the data source to the source BindingSource.
             ProjectBindingSource.DataSource = ProjectDataTable
+            ' The grid makes the new table's columns only when its data source is set again.
+            dgvProjects.DataSource = Nothing
+            dgvProjects.DataSource = ProjectBindingSource
 
             ' An empty result shows the "No completed projects" label and disables the details
             ' button.
