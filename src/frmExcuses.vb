@@ -105,7 +105,9 @@ Public Class frmExcuses
 
         Call sInsertExcuse(strCategory, strSubCategory, strClass, intProjectID, intTaskID, strTask, txtExcuse.Text)
 
-        Dispose()
+        ' Close ends the dialog (FormClosing disposes it); a modal dialog that disposes itself
+        ' leaves its owner disabled under Mono.
+        Close()
 
 
     End Sub
@@ -124,7 +126,7 @@ Public Class frmExcuses
 
             Call sInsertExcuse(strCategory, strSubCategory, strClass, intProjectID, intTaskID, strTask, txtExcuse.Text)
 
-            Dispose()
+            Close()
         End If
 
 

@@ -66,9 +66,9 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Formats the stored pause of one task as text such as "1 hr 5 mins 30 secs". Parts equal to 0
-    ''' are left out, so a task with no pause gives an empty string. Text without an hours part
-    ''' starts with a space.
+    ''' Formats the stored pause of one task as text such as "1 hr 5 mins 30 secs". Carried minutes
+    ''' and hours are added to the stored PauseMinutes and PauseHours. Parts equal to 0 are left out,
+    ''' so a task with no pause gives an empty string. Text without an hours part starts with a space.
     ''' </summary>
     Private Function fnGetTotalPauseTimeString(ByVal pTaskId As Double) As String
         Dim strPause As String, intPauseSeconds As Integer, intPauseMinutes As Integer, intPauseHours As Integer, intPauseDays As Integer
@@ -102,18 +102,20 @@ Public Class frmMain
             pReader.Close()
         End Using
         If intPauseSeconds > 59 Then
-            intPauseMinutes = intPauseSeconds \ 60
-            intPauseSeconds = intPauseSeconds - (intPauseMinutes * 60)
+            Dim intTotalMinutes As Integer = intPauseSeconds \ 60
+            intPauseSeconds = intPauseSeconds - (intTotalMinutes * 60)
             If intPauseSeconds < 0 Then
                 intPauseSeconds = intPauseSeconds * -1
             End If
+            intPauseMinutes = intPauseMinutes + intTotalMinutes
         End If
         If intPauseMinutes > 59 Then
-            intPauseHours = intPauseMinutes \ 60
-            intPauseMinutes = intPauseMinutes - (intPauseHours * 60)
+            Dim intTotalHours As Integer = intPauseMinutes \ 60
+            intPauseMinutes = intPauseMinutes - (intTotalHours * 60)
             If intPauseMinutes < 0 Then
                 intPauseMinutes = intPauseMinutes * -1
             End If
+            intPauseHours = intPauseHours + intTotalHours
         End If
         strHex = "hr"
         strMinutes = "min"
@@ -743,8 +745,9 @@ Public Class frmMain
                 dblTaskId = taskReader(2).ToString
                 datExecDate = taskReader(5).ToString
                 strStatus = taskReader(16).ToString
-                ' Only the month numbers are compared.
-                If DateAndTime.Month(datExecDate) < DateAndTime.Month(Date.Today) Then
+                ' Whole months are compared, so a row from any earlier month, in this year or an
+                ' earlier one, is marked.
+                If DateDiff(DateInterval.Month, datExecDate, Date.Today) > 0 Then
                     If strStatus <> "Incomplete" And strStatus <> "Done" Then
                         clsTask.sChangeStatus("Incomplete", dblTaskId)
                     End If

@@ -537,7 +537,8 @@ Public Class frmNewTask
 	End Sub
 
 	Private Sub txtDays_KeyUp(sender As Object, _
-							  e As System.Windows.Forms.KeyEventArgs)
+							  e As System.Windows.Forms.KeyEventArgs) _
+							 Handles txtDays.KeyUp
 
 
 		If e.KeyCode = Keys.Enter Then
@@ -548,7 +549,8 @@ Public Class frmNewTask
 	End Sub
 
 	Private Sub txtHours_KeyUp(sender As Object, _
-							   e As System.Windows.Forms.KeyEventArgs)
+							   e As System.Windows.Forms.KeyEventArgs) _
+							 Handles txtHours.KeyUp
 
 		If e.KeyCode = Keys.Enter Then
 			txtMinutes.Focus()
@@ -557,7 +559,8 @@ Public Class frmNewTask
 	End Sub
 
 	Private Sub txtMinutes_KeyUp(sender As Object, _
-								 e As System.Windows.Forms.KeyEventArgs)
+								 e As System.Windows.Forms.KeyEventArgs) _
+							 Handles txtMinutes.KeyUp
 
 		If e.KeyCode = Keys.Enter Then
 			cboFrequency.Focus()

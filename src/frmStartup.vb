@@ -90,7 +90,9 @@ Public Class frmStartup
     End Sub
 
     Private Sub btnContinue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnContinue.Click
-        Me.Dispose()
+        ' Close ends the dialog; a modal dialog that disposes itself leaves the main window
+        ' disabled under Mono.
+        Me.Close()
     End Sub
 
     Private Sub btnRegister_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRegister.Click
@@ -103,7 +105,7 @@ Public Class frmStartup
             My.Settings.gblnPurchased = False
         End If
 
-        Me.Dispose()
+        Me.Close()
     End Sub
 
 End Class

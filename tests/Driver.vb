@@ -57,6 +57,23 @@ Public Module Driver
         End Try
     End Sub
 
+    ''' <summary>The open form of that type (the last one opened).</summary>
+    Public Function OpenForm(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().Last()
+    End Function
+
+    ''' <summary>Types into a box as a user does: focuses it, then types; moving on leaves it.</summary>
+    Public Sub TypeInto(box As Control, text As String)
+        box.Focus()
+        box.Text = text
+    End Sub
+
+    ''' <summary>Selects a grid row as a click on it does.</summary>
+    Public Sub SelectRow(grid As DataGridView, index As Integer)
+        grid.CurrentCell = Nothing
+        grid.CurrentCell = grid.Rows(index).Cells(1)
+    End Sub
+
     Public Function Find(Of T As Control)(parent As Control, name As String) As T
         Return CType(parent.Controls.Find(name, True).Single(), T)
     End Function
