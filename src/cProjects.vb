@@ -579,7 +579,7 @@ Public Class cProjects
 
     ''' <summary>
     ''' Inserts one task row. ProjectID is passed explicitly here and is not taken from
-    ''' frmMain.intProjectID, so the two can differ.
+    ''' frmProjectExecution.intProjectID, so the two can differ.
     ''' </summary>
     Public Sub sInsertNewProjectTask(pProjectID As Long,
                                      pProject As String,
@@ -1043,10 +1043,10 @@ Public Class cProjects
 
             paramProjectID = New OleDb.OleDbParameter
             paramProjectID.OleDbType = OleDb.OleDbType.Double
-            ' Task statements are limited to the project currently held in frmMain.intProjectID.
-            ' That value must be set to the owning project before any task call, or the update
-            ' matches no rows.
-            paramProjectID.Value = frmMain.intProjectID
+            ' Task statements are limited to the project of the execution window,
+            ' frmProjectExecution.intProjectID. That value must be set to the owning project before
+            ' any task call, or the update matches no rows.
+            paramProjectID.Value = frmProjectExecution.intProjectID
 
             cmd.Parameters.Add(paramStatus)
             cmd.Parameters.Add(paramTaskID)
@@ -1102,7 +1102,7 @@ Public Class cProjects
 
             paramProjectID = New OleDb.OleDbParameter
             paramProjectID.OleDbType = OleDb.OleDbType.Double
-            paramProjectID.Value = frmMain.intProjectID
+            paramProjectID.Value = frmProjectExecution.intProjectID
 
             cmd.Parameters.Add(paramDateStart)
             cmd.Parameters.Add(paramTimeStart)
@@ -1161,7 +1161,7 @@ Public Class cProjects
 
             paramProjectID = New OleDb.OleDbParameter
             paramProjectID.OleDbType = OleDb.OleDbType.Double
-            paramProjectID.Value = frmMain.intProjectID
+            paramProjectID.Value = frmProjectExecution.intProjectID
 
             cmd.Parameters.Add(paramSeconds)
             cmd.Parameters.Add(paramMinutes)
@@ -1209,7 +1209,7 @@ Public Class cProjects
 
             paramProjectID = New OleDb.OleDbParameter
             paramProjectID.OleDbType = OleDb.OleDbType.Double
-            paramProjectID.Value = frmMain.intProjectID
+            paramProjectID.Value = frmProjectExecution.intProjectID
 
             cmd.Parameters.Add(paramDateOnResume)
             cmd.Parameters.Add(paramTimeOnResume)
@@ -1242,7 +1242,7 @@ Public Class cProjects
 
             Dim paramProjectID As New OleDb.OleDbParameter
             paramProjectID.OleDbType = OleDb.OleDbType.Double
-            paramProjectID.Value = frmMain.intProjectID
+            paramProjectID.Value = frmProjectExecution.intProjectID
 
             cmd.Parameters.Add(paramTaskID)
             cmd.Parameters.Add(paramProjectID)
@@ -1280,7 +1280,7 @@ Public Class cProjects
 
             Dim paramProjectID As New OleDb.OleDbParameter
             paramProjectID.OleDbType = OleDb.OleDbType.Double
-            paramProjectID.Value = frmMain.intProjectID
+            paramProjectID.Value = frmProjectExecution.intProjectID
 
             cmd.Parameters.Add(paramTaskID)
             cmd.Parameters.Add(paramProjectID)
@@ -1318,7 +1318,7 @@ Public Class cProjects
 
             Dim paramProjectID As New OleDb.OleDbParameter
             paramProjectID.OleDbType = OleDb.OleDbType.Double
-            paramProjectID.Value = frmMain.intProjectID
+            paramProjectID.Value = frmProjectExecution.intProjectID
 
             cmd.Parameters.Add(paramTaskID)
             cmd.Parameters.Add(paramProjectID)
@@ -1379,7 +1379,7 @@ Public Class cProjects
 
             paramProjectID = New OleDb.OleDbParameter
             paramProjectID.OleDbType = OleDb.OleDbType.Double
-            paramProjectID.Value = frmMain.intProjectID
+            paramProjectID.Value = frmProjectExecution.intProjectID
 
             paramTaskID = New OleDb.OleDbParameter
             paramTaskID.OleDbType = OleDb.OleDbType.Double
@@ -1432,7 +1432,7 @@ Public Class cProjects
 
             paramProjectID = New OleDb.OleDbParameter
             paramProjectID.OleDbType = OleDb.OleDbType.Double
-            paramProjectID.Value = frmMain.intProjectID
+            paramProjectID.Value = frmProjectExecution.intProjectID
 
             cmd.Parameters.Add(paramStatus)
             cmd.Parameters.Add(paramPauseStart)
@@ -1491,7 +1491,7 @@ Public Class cProjects
 
             paramProjectID = New OleDb.OleDbParameter
             paramProjectID.OleDbType = OleDb.OleDbType.Double
-            paramProjectID.Value = frmMain.intProjectID
+            paramProjectID.Value = frmProjectExecution.intProjectID
 
             cmd.Parameters.Add(paramDateEnd)
             cmd.Parameters.Add(paramPauseTime)
@@ -1533,7 +1533,7 @@ Public Class cProjects
 
             paramProjectID = New OleDb.OleDbParameter
             paramProjectID.OleDbType = OleDb.OleDbType.Double
-            paramProjectID.Value = frmMain.intProjectID
+            paramProjectID.Value = frmProjectExecution.intProjectID
 
             cmd.Parameters.Add(paramTotalTime)
             cmd.Parameters.Add(paramTaskID)

@@ -868,6 +868,9 @@ Public Class frmMain
         'added new code for tracking pauses
         Dim clsProject As New cProjects
         Dim strMessage As String
+        ' The execution window keeps the project it is opened or stopped for, whatever row the
+        ' grid moves to afterwards.
+        frmProjectExecution.intProjectID = intProjectID
         ' The caption tracks the project state: Start or Resume → Stop, Stop → Resume.
         ' dgvProjects_RowEnter maps Started/Resumed to Stop and Stopped to Resume.
         If btnProjectStart.Text = "Start" Then ' started

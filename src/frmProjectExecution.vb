@@ -16,6 +16,13 @@ Public Class frmProjectExecution
     ''' name, which hide intTaskTimeSeconds inside them.
     ''' </summary>
     Dim intPauseSeconds As Integer = 0, intTotalTimeSeconds As Integer = 0, intTaskTimeSeconds As Integer = 0
+    ''' <summary>
+    ''' The project this window was opened for; frmMain sets it before showing the window, and
+    ''' cProjects' task methods act on it.
+    ''' </summary>
+    Public intProjectID As Integer = 0
+    ''' <summary>The names of that project, kept at Load from the settings that frmMain set for it.</summary>
+    Dim strCategory As String = "", strSubCategory As String = "", strProject As String = ""
 
     '*****************************************************************************************
     Private Function fnGetTotalPauseTimeString(pTaskId As Double) As String
@@ -28,10 +35,10 @@ Public Class frmProjectExecution
         strPauseString = ""
         intPauseSecs = 0 : intPauseMinutes = 0 : intPauseHours = 0 : intPauseDays = 0
         ' Only TaskID is a positional parameter. ProjectID is built into the text from
-        ' frmMain.intProjectID.
+        ' intProjectID.
         strPauseStatement = "Select PauseSeconds, PauseMinutes, PauseHours, PauseDays " & _
                             "From ProjectTasks Where TaskID = ? " & _
-                            "And ProjectID = " & frmMain.intProjectID
+                            "And ProjectID = " & intProjectID
         Using PauseConnection As New OleDbConnection(My.Settings.MaelstromConnectionString)
             PauseConnection.Open()
             Dim PauseCommand As OleDbCommand = New OleDbCommand(strPauseStatement, PauseConnection)
@@ -95,7 +102,7 @@ Public Class frmProjectExecution
         intTotalSecs = 0 : intTotalTimeMinutes = 0 : intTotalTimeHours = 0 : intTotalTimeDays = 0
         strTotalStatement = "Select TotalTimeSeconds, TotalTimeMinutes, TotalTimeHours, TotalTimeDays " & _
                             "From ProjectTasks Where TaskID = ? " & _
-                            "And ProjectID = " & frmMain.intProjectID
+                            "And ProjectID = " & intProjectID
         Using ProjectTotalTimeConnection As New OleDbConnection(My.Settings.MaelstromConnectionString)
             ProjectTotalTimeConnection.Open()
             Dim ProjectTotalTimeCommand As OleDbCommand = New OleDbCommand(strTotalStatement, ProjectTotalTimeConnection)
@@ -173,7 +180,7 @@ Public Class frmProjectExecution
         ' Formatting the run time also writes pintRunTimeSeconds to the project through
         ' sUpdateProjectRunTime, with zero minutes and hours, so calling this function changes the
         ' database.
-        objProjects.sUpdateProjectRunTime(pintRunTimeSeconds, 0, 0, frmMain.intProjectID)
+        objProjects.sUpdateProjectRunTime(pintRunTimeSeconds, 0, 0, intProjectID)
 
         strHr = "hr" : strMin = "min" : strS = "sec"
         If intTaskTimeHours > 1 Then strHr = "hrs" Else strHr = "hr"
@@ -249,11 +256,11 @@ Public Class frmProjectExecution
             objProjects.sTaskPausing("Paused", dtTaskTime, intTaskID)
             btnProjectTaskStart.Text = "Resume"
             Dim objExcuses As New frmExcuses
-            objExcuses.strCategory = My.Settings.gstrCategory.ToString
-            objExcuses.strSubCategory = My.Settings.gstrSubCategory.ToString
+            objExcuses.strCategory = strCategory
+            objExcuses.strSubCategory = strSubCategory
             objExcuses.intTaskID = intTaskID
             objExcuses.strTask = strProjectTask
-            objExcuses.intProjectID = frmMain.intProjectID
+            objExcuses.intProjectID = intProjectID
             objExcuses.strClass = "Project"
             ' ShowDialog blocks, so the refresh below runs only after the reason form closes.
             objExcuses.ShowDialog()
@@ -370,7 +377,7 @@ Public Class frmProjectExecution
         ' by index throughout the form (Cells(0), Cells(1), Cells(3)), so reordering the select
         ' breaks those reads.
         GetData("Select TaskID, ProjectTask, Priority, Status " & _
-                "From ProjectTasks Where Status <> 'Done' And ProjectID = " & frmMain.intProjectID & _
+                "From ProjectTasks Where Status <> 'Done' And ProjectID = " & intProjectID & _
                 " Order By TaskOrder")
         ' Widths are set after GetData because it regenerates the columns.
         dgvProjectTasks.Columns(0).Width = 10
@@ -401,6 +408,7 @@ Public Class frmProjectExecution
     Public Sub frmProjectExecution_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         ' Running tasks are stopped before the form closes, so their elapsed time is written.
         sShutDownRunningTasks()
+        frmMain.intProjectID = intProjectID
         frmMain.btnProjectStart.Text = "Stop"
         frmMain.sManageProjectExecution()
     End Sub
@@ -425,7 +433,8 @@ Public Class frmProjectExecution
         txtListItem.BackColor = Color.Azure
         TabPage1.BackColor = Color.Cornsilk
         TabPage2.BackColor = Color.Cornsilk
-        lblTitle.Text = My.Settings.gstrCategory & " " & My.Settings.gstrSubCategory & ": " & My.Settings.gstrProject
+        strCategory = My.Settings.gstrCategory : strSubCategory = My.Settings.gstrSubCategory : strProject = My.Settings.gstrProject
+        lblTitle.Text = strCategory & " " & strSubCategory & ": " & strProject
     End Sub
 
     '*******************************************************************************************
@@ -534,9 +543,10 @@ Public Class frmProjectExecution
     Private Sub NewProjectTaskToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewProjectTaskToolStripMenuItem.Click
         My.Settings.gblnProjectTaskList = True
         Dim obJProject As New frmNewProject
-        obJProject.cboCategories.Text = My.Settings.gstrCategory
-        obJProject.cboSubCategories.Text = My.Settings.gstrSubCategory
-        obJProject.cboProjects.Text = My.Settings.gstrProject
+        obJProject.cboCategories.Text = strCategory
+        obJProject.cboSubCategories.Text = strSubCategory
+        obJProject.cboProjects.Text = strProject
+        obJProject.intProjectID = intProjectID
         obJProject.sGetProjectInfo()
         obJProject.Show()
     End Sub
@@ -618,7 +628,7 @@ Public Class frmProjectExecution
     Private Sub sGetNotes()
         ' Only notes of the current project and of intTaskID are shown.
         Dim strSelect As String = "Select DiaryID, DiaryItem From ProjectTaskDiary " & _
-                                      "Where ProjectID = " & frmMain.intProjectID & " And TaskID = " & intTaskID
+                                      "Where ProjectID = " & intProjectID & " And TaskID = " & intTaskID
 
         dgvDiary.Columns.Clear()
         intDiaryID = 0
@@ -662,7 +672,7 @@ Public Class frmProjectExecution
     End Sub
     '*****************************************************************
     Private Sub sSaveNewNote()
-        sInsertProjectTaskDiary(frmMain.intProjectID, intTaskID, strProjectTask, txtNote.Text)
+        sInsertProjectTaskDiary(intProjectID, intTaskID, strProjectTask, txtNote.Text)
         sGetNotes()
         dgvDiary.Columns(0).Visible = False
         dgvDiary.Columns(1).Width = 252
@@ -807,7 +817,7 @@ Public Class frmProjectExecution
     Dim intListItemID As Integer = 0, intListRowIndex As Integer = -1
     Private Sub sGetListItems()
         Dim strSelect As String = "Select ListID, ListItem From ProjectTaskLists " & _
-                                      "Where ProjectID = " & frmMain.intProjectID & " And TaskID = " & intTaskID
+                                      "Where ProjectID = " & intProjectID & " And TaskID = " & intTaskID
 
         dgvList.Columns.Clear()
         intListItemID = 0
@@ -848,7 +858,7 @@ Public Class frmProjectExecution
     End Sub
     '*****************************************************************
     Private Sub sSaveNewListItem()
-        sInsertProjectTaskListItem(frmMain.intProjectID, intTaskID, strProjectTask, txtListItem.Text)
+        sInsertProjectTaskListItem(intProjectID, intTaskID, strProjectTask, txtListItem.Text)
         sGetListItems()
         dgvList.Columns(0).Visible = False
         dgvList.Columns(1).Width = 252
@@ -922,7 +932,7 @@ Public Class frmProjectExecution
     '*******************************************************************************
     Private Sub btnPrintNotes_Click(sender As System.Object, e As System.EventArgs) Handles btnPrintNotes.Click
         Dim objNotes As New frmProjectTaskNotes
-        objNotes.intProjectID = frmMain.intProjectID
+        objNotes.intProjectID = intProjectID
         objNotes.intTaskID = intTaskID
         objNotes.Show()
     End Sub
@@ -930,7 +940,7 @@ Public Class frmProjectExecution
     '***********************************************************************************
     Private Sub btnPrintList_Click(sender As System.Object, e As System.EventArgs) Handles btnPrintList.Click
         Dim objList As New frmProjectTaskList
-        objList.intProjectID = frmMain.intProjectID
+        objList.intProjectID = intProjectID
         objList.intTaskID = intTaskID
         objList.Show()
     End Sub
@@ -938,7 +948,7 @@ Public Class frmProjectExecution
     '************************************************************************************
     Private Sub PrintProjectTasksToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles PrintProjectTasksToolStripMenuItem.Click
         Dim objProjectTasks As New frmListOfProjectTasks
-        objProjectTasks.intProjectID = frmMain.intProjectID
+        objProjectTasks.intProjectID = intProjectID
         objProjectTasks.Show()
     End Sub
 End Class

@@ -74,6 +74,11 @@ Public Module Driver
         grid.CurrentCell = grid.Rows(index).Cells(1)
     End Sub
 
+    ''' <summary>Clicks a control that has no PerformClick (a list box) on its selected item.</summary>
+    Public Sub ClickOn(control As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
+
     Public Function Find(Of T As Control)(parent As Control, name As String) As T
         Return CType(parent.Controls.Find(name, True).Single(), T)
     End Function

@@ -1,0 +1,87 @@
+Public Class ProjectTests
+
+    ''' <summary>Opens Projects > Definitions and makes a project with its tasks, as a user types them.</summary>
+    Private Shared Function DefineProject(main As frmMain, project As String, ParamArray tasks() As String) As frmNewProject
+        main.NewProjectToolStripMenuItem1.PerformClick()
+        Dim definition As frmNewProject = OpenForm(Of frmNewProject)()
+        TypeInto(definition.cboCategories, "Work")
+        TypeInto(definition.cboSubCategories, "Site")
+        TypeInto(definition.cboProjects, project)
+        For Each task In tasks
+            TypeInto(definition.txtTasks, task)
+            TypeInto(definition.txtHours, "2")
+            definition.btnNewTasks.PerformClick()
+        Next
+        Return definition
+    End Function
+
+    Private Shared Function Tasks(database As String, projectID As Integer) As String()
+        Return Query(database, "Select ProjectTask From ProjectTasks Where ProjectID = ? Order By TaskOrder", projectID).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub AProjectIsDefinedWithOrderedTasks()
+        Dim database As String = NewDatabase()
+        OnUiThread(Sub()
+                       Dim main As frmMain = StartMain()
+                       Dim definition As frmNewProject = DefineProject(main, "Launch", "Plan", "Build", "Ship", "")
+                       Assert.Equal({"Plan", "Build", "Ship"}, definition.lstProjectTasks.Items.Cast(Of String))
+                       definition.btnTaskOrder.PerformClick()
+                       definition.lstProjectTasks.SelectedIndex = 0
+                       ClickOn(definition.lstProjectTasks)
+                       definition.lstProjectTasks.SelectedIndex = 2
+                       ClickOn(definition.lstProjectTasks)
+                       definition.btnTaskOrder.PerformClick()
+                       definition.lstProjectTasks.SelectedIndex = definition.lstProjectTasks.Items.IndexOf("Build")
+                       ClickOn(definition.lstProjectTasks)
+                       Assert.Equal("Edit Task", definition.btnNewTasks.Text)
+                       Answering(Sub(dialog) ClickText(dialog, "Yes"), Sub() definition.btnDelete.PerformClick())
+                       definition.Close()
+                       Assert.Equal({"Launch"}, main.dgvProjects.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value))
+                   End Sub)
+        Assert.Equal({"Ship", "Plan"}, Tasks(database, 1))
+        Assert.Equal({1L, 2L}, Query(database, "Select TaskOrder From ProjectTasks Order By TaskOrder").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+    End Sub
+
+    <Fact>
+    Public Sub TheExecutionWindowKeepsTheProjectItWasStartedFor()
+        Dim database As String = NewDatabase()
+        OnUiThread(Sub()
+                       Dim main As frmMain = StartMain()
+                       DefineProject(main, "Alpha", "A1", "A2").Close()
+                       DefineProject(main, "Beta", "B1", "B2").Close()
+                       SelectRow(main.dgvProjects, 1)
+                       main.btnProjectStart.PerformClick()
+                       Dim execution As frmProjectExecution = OpenForm(Of frmProjectExecution)()
+                       SelectRow(main.dgvProjects, 0)
+                       Assert.Equal({"B1", "B2"}, execution.dgvProjectTasks.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value))
+                       SelectRow(execution.dgvProjectTasks, 1)
+                       execution.btnProjectTaskStart.PerformClick()
+                       Answering(Sub(dialog)
+                                     TypeInto(CType(dialog, frmExcuses).txtExcuse, "Waiting on parts")
+                                     CType(dialog, frmExcuses).btnOK.PerformClick()
+                                 End Sub,
+                                 Sub() execution.btnProjectTaskStart.PerformClick())
+                       SelectRow(execution.dgvProjectTasks, 1)
+                       TypeInto(execution.txtNote, "Call the supplier")
+                       execution.btnAdd.PerformClick()
+                       execution.tabProjectTasks.SelectedTab = execution.TabPage2
+                       TypeInto(execution.txtListItem, "Bolts")
+                       execution.btnAddListItem.PerformClick()
+                       execution.NewProjectTaskToolStripMenuItem.PerformClick()
+                       Dim definition As frmNewProject = OpenForm(Of frmNewProject)()
+                       TypeInto(definition.txtTasks, "B3")
+                       definition.btnNewTasks.PerformClick()
+                       definition.Close()
+                       Assert.Equal(3, execution.dgvProjectTasks.RowCount)
+                       execution.Close()
+                   End Sub)
+        Assert.Equal({"B1", "B2", "B3"}, Tasks(database, 2))
+        Assert.Equal({"Idle", "Stopped"}, Query(database, "Select Status From Projects Order By ProjectID").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()))
+        Assert.Equal("Stopped", Query(database, "Select Status From ProjectTasks Where ProjectTask = 'B2'").Rows(0)(0))
+        Assert.Equal({"2", "Project", "Work", "Site", "Waiting on parts"}, Query(database, "Select ProjectID, Class, Category, SubCategory, Excuse From Excuses").Rows(0).ItemArray.Select(Function(v) v.ToString()))
+        Assert.Equal({"2", "B2", "Call the supplier"}, Query(database, "Select ProjectID, ProjectTask, DiaryItem From ProjectTaskDiary").Rows(0).ItemArray.Select(Function(v) v.ToString()))
+        Assert.Equal({"2", "B2", "Bolts"}, Query(database, "Select ProjectID, ProjectTask, ListItem From ProjectTaskLists").Rows(0).ItemArray.Select(Function(v) v.ToString()))
+    End Sub
+
+End Class
