@@ -7,6 +7,7 @@ Public Class ProjectTests
         TypeInto(definition.cboCategories, "Work")
         TypeInto(definition.cboSubCategories, "Site")
         TypeInto(definition.cboProjects, project)
+        definition.txtTasks.Focus()
         For Each task In tasks
             TypeInto(definition.txtTasks, task)
             TypeInto(definition.txtHours, "2")
@@ -82,6 +83,74 @@ Public Class ProjectTests
         Assert.Equal({"2", "Project", "Work", "Site", "Waiting on parts"}, Query(database, "Select ProjectID, Class, Category, SubCategory, Excuse From Excuses").Rows(0).ItemArray.Select(Function(v) v.ToString()))
         Assert.Equal({"2", "B2", "Call the supplier"}, Query(database, "Select ProjectID, ProjectTask, DiaryItem From ProjectTaskDiary").Rows(0).ItemArray.Select(Function(v) v.ToString()))
         Assert.Equal({"2", "B2", "Bolts"}, Query(database, "Select ProjectID, ProjectTask, ListItem From ProjectTaskLists").Rows(0).ItemArray.Select(Function(v) v.ToString()))
+    End Sub
+
+    <Fact>
+    Public Sub AProjectRunsToDoneAndIsViewedAmongTheCompleted()
+        Dim database As String = NewDatabase()
+        OnUiThread(Sub()
+                       Dim main As frmMain = StartMain()
+                       DefineProject(main, "Gamma", "G1", "G2").Close()
+                       SelectRow(main.dgvProjects, 0)
+                       main.btnProjectStart.PerformClick()
+                       Dim execution As frmProjectExecution = OpenForm(Of frmProjectExecution)()
+                       SelectRow(execution.dgvProjectTasks, 0)
+                       execution.btnProjectTaskStart.PerformClick()
+                       SelectRow(execution.dgvProjectTasks, 0)
+                       TypeInto(execution.txtNote, "Poured the base")
+                       execution.btnAdd.PerformClick()
+                       execution.btnProjectTaskDone.PerformClick()
+                       Assert.StartsWith("The task took", OpenForm(Of frmMessage)().lblMessage.Text)
+                       Assert.Equal({"G2"}, execution.dgvProjectTasks.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value))
+                       SelectRow(main.dgvProjects, 0)
+                       main.btnProjectStart.PerformClick()
+                       Assert.True(execution.IsDisposed)
+                       Assert.Equal("Resume", main.btnProjectStart.Text)
+                       SelectRow(main.dgvProjects, 0)
+                       main.btnProjectStart.PerformClick()
+                       Assert.True(OpenForm(Of frmProjectExecution)().Visible)
+                       SelectRow(main.dgvProjects, 0)
+                       Answering(Sub(dialog) ClickText(dialog, "No"), Sub() main.btnProjectDone.PerformClick())
+                       Assert.Equal("Resumed", Query(database, "Select Status From Projects").Rows(0)(0))
+                       Answering(Sub(dialog) ClickText(dialog, "Yes"), Sub() main.btnProjectDone.PerformClick())
+                       Assert.True(main.lblNoProjects.Visible)
+                       Assert.StartsWith("The project took", OpenForm(Of frmMessage)().lblMessage.Text)
+                       main.CompletedToolStripMenuItem.PerformClick()
+                       Dim completed As frmViewCompletedProject = OpenForm(Of frmViewCompletedProject)()
+                       completed.cboCategories.SelectedItem = "Work"
+                       completed.cboSubCategories.SelectedItem = "Site"
+                       SelectRow(completed.dgvProjects, 0)
+                       completed.btnDetails.PerformClick()
+                       Dim details As frmCompletedProject = OpenForm(Of frmCompletedProject)()
+                       Assert.Equal({"G1", "G2"}, details.dgvProjectTasks.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value))
+                       SelectRow(details.dgvProjectTasks, 0)
+                       Assert.Equal("Poured the base", details.dgvDiary.Rows(0).Cells(1).Value)
+                   End Sub)
+        Dim project As DataRow = Query(database, "Select Status, DateEnd From Projects").Rows(0)
+        Assert.Equal({"Done", Date.Today.ToString()}, project.ItemArray.Select(Function(v) v.ToString()))
+    End Sub
+
+    <Fact>
+    Public Sub ImportCopiesAnotherProjectsTasksWithTheirNotesAndLists()
+        Dim database As String = NewDatabase()
+        OnUiThread(Sub()
+                       Dim main As frmMain = StartMain()
+                       DefineProject(main, "Alpha", "A1", "A2").Close()
+                       Execute(database, "Insert Into ProjectTaskDiary (ProjectID, TaskID, ProjectTask, DiaryItem) Values (1, 1, 'A1', 'Check the plans')")
+                       Execute(database, "Insert Into ProjectTaskLists (ProjectID, TaskID, ProjectTask, ListItem) Values (1, 1, 'A1', 'Ruler')")
+                       Dim definition As frmNewProject = DefineProject(main, "Delta")
+                       definition.btnImport.PerformClick()
+                       Dim import As frmImportProjectDef = OpenForm(Of frmImportProjectDef)()
+                       import.cboCategories.SelectedItem = "Work"
+                       import.cboSubCategories.SelectedItem = "Site"
+                       import.cboProjects.SelectedItem = "Alpha"
+                       import.btnImport.PerformClick()
+                       definition.btnImport.PerformClick()
+                       Assert.Equal({"A1", "A2"}, definition.lstProjectTasks.Items.Cast(Of String))
+                   End Sub)
+        Assert.Equal({"A1", "A2"}, Tasks(database, 2))
+        Assert.Equal({"2", "3", "Check the plans"}, Query(database, "Select ProjectID, TaskID, DiaryItem From ProjectTaskDiary Where ProjectID = 2").Rows(0).ItemArray.Select(Function(v) v.ToString()))
+        Assert.Equal({"2", "3", "Ruler"}, Query(database, "Select ProjectID, TaskID, ListItem From ProjectTaskLists Where ProjectID = 2").Rows(0).ItemArray.Select(Function(v) v.ToString()))
     End Sub
 
 End Class
