@@ -46,6 +46,7 @@ Namespace Microsoft.Reporting.WinForms
                     dgvReport.Rows.Add(fields.Select(Function(f) properties(f.Element(ns + "DataField").Value)?.GetValue(item)).ToArray())
                 Next
             Next
+            dgvReport.AutoResizeColumns()
         End Sub
 
         Private Shared Function Rows(value As Object) As IEnumerable
