@@ -37,10 +37,15 @@ Public Class ProjectTests
                        ClickOn(definition.lstProjectTasks)
                        Assert.Equal("Edit Task", definition.btnNewTasks.Text)
                        Answering(Sub(dialog) ClickText(dialog, "Yes"), Sub() definition.btnDelete.PerformClick())
+                       Answering(Sub(dialog)
+                                     dialog.Controls.OfType(Of TextBox)().Single().Text = "Launch Two"
+                                     ClickText(dialog, "OK")
+                                 End Sub, Sub() definition.btnEditProjectName.PerformClick())
                        definition.Close()
-                       Assert.Equal({"Launch"}, main.dgvProjects.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value))
+                       Assert.Equal({"Launch Two"}, main.dgvProjects.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value))
                    End Sub)
         Assert.Equal({"Ship", "Plan"}, Tasks(database, 1))
+        Assert.Equal(2, Query(database, "Select * From ProjectTasks Where Project = 'Launch Two'").Rows.Count)
         Assert.Equal({1L, 2L}, Query(database, "Select TaskOrder From ProjectTasks Order By TaskOrder").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
     End Sub
 
