@@ -1052,7 +1052,7 @@ Public Class frmMain
 
     End Sub
     ''' <summary>
-    ''' Reloads dgvToDo through bindingSource1, which frmMain_Load binds to the grid once. intTaskID
+    ''' Reloads dgvToDo through bindingSource1, which is bound to the grid again after each load. intTaskID
     ''' goes back to 0 so Start does nothing until a row is entered again.
     ''' </summary>
     Private Sub GetData(ByVal selectCommand As String)
@@ -1255,7 +1255,7 @@ Public Class frmMain
         Me.sGetAnnualTasks("Once a year on...", Date.Today)
       
 
-        ' The grid is bound once here; GetData only replaces bindingSource1's data source.
+        ' The grid is bound here; GetData replaces bindingSource1's data source and binds it again.
         dgvToDo.DataSource = bindingSource1
         GetData("Select TaskID, Task, Priority, Status " & _
                 "From TaskExecution " & _
@@ -1265,8 +1265,8 @@ Public Class frmMain
         dgvToDo.Columns(2).Width = 75
         dgvToDo.Columns(3).Width = 70
         sSetTaskRowColours()
-        ' The project grid is bound once here; GetProjects only replaces ProjectBindingSource's
-        ' data source.
+        ' The project grid is bound here; GetProjects replaces ProjectBindingSource's data source
+        ' and binds it again.
         dgvProjects.DataSource = ProjectBindingSource
         sRefreshProjectList()
 

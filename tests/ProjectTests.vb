@@ -69,8 +69,16 @@ Public Class ProjectTests
                                  End Sub,
                                  Sub() execution.btnProjectTaskStart.PerformClick())
                        SelectRow(execution.dgvProjectTasks, 1)
-                       TypeInto(execution.txtNote, "Call the supplier")
+                       TypeInto(execution.txtNote, "Call the suplier")
                        execution.btnAdd.PerformClick()
+                       TypeInto(execution.txtNote, "Scrap this")
+                       execution.btnAdd.PerformClick()
+                       SelectRow(execution.dgvDiary, 0)
+                       execution.btnEdit.PerformClick()
+                       TypeInto(execution.txtNote, "Call the supplier")
+                       execution.btnEdit.PerformClick()
+                       SelectRow(execution.dgvDiary, 1)
+                       Answering(Sub(dialog) ClickText(dialog, "Yes"), Sub() execution.btnDelete.PerformClick())
                        execution.tabProjectTasks.SelectedTab = execution.TabPage2
                        TypeInto(execution.txtListItem, "Bolts")
                        execution.btnAddListItem.PerformClick()
@@ -86,7 +94,7 @@ Public Class ProjectTests
         Assert.Equal({"Idle", "Stopped"}, Query(database, "Select Status From Projects Order By ProjectID").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()))
         Assert.Equal("Stopped", Query(database, "Select Status From ProjectTasks Where ProjectTask = 'B2'").Rows(0)(0))
         Assert.Equal({"2", "Project", "Work", "Site", "Waiting on parts"}, Query(database, "Select ProjectID, Class, Category, SubCategory, Excuse From Excuses").Rows(0).ItemArray.Select(Function(v) v.ToString()))
-        Assert.Equal({"2", "B2", "Call the supplier"}, Query(database, "Select ProjectID, ProjectTask, DiaryItem From ProjectTaskDiary").Rows(0).ItemArray.Select(Function(v) v.ToString()))
+        Assert.Equal({"2 B2 Call the supplier"}, Query(database, "Select ProjectID || ' ' || ProjectTask || ' ' || DiaryItem From ProjectTaskDiary").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()))
         Assert.Equal({"2", "B2", "Bolts"}, Query(database, "Select ProjectID, ProjectTask, ListItem From ProjectTaskLists").Rows(0).ItemArray.Select(Function(v) v.ToString()))
     End Sub
 
