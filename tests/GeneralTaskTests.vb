@@ -98,10 +98,10 @@ Public Class GeneralTaskTests
                        Assert.Equal("Pause", main.btnStart.Text)
                        Assert.True(main.btnDone.Enabled)
                        Execute(database, "Update TaskExecution Set StartTime = ?, PauseSeconds = 90, PauseMinutes = 1, PauseHours = 0",
-                               "0001-01-01 " & Date.Now.AddHours(-1).ToString("HH:mm:ss"))
+                               "0001-01-01 " & Date.Now.AddMinutes(-10).ToString("HH:mm:ss"))
                        main.btnDone.PerformClick()
                        Assert.True(main.lblNoTasks.Visible)
-                       Assert.Matches("^The task took  57 mins 3\d secs to complete\.$", OpenForm(Of frmMessage)().lblMessage.Text)
+                       Assert.Matches("^The task took  7 mins 3\d secs to complete\.$", OpenForm(Of frmMessage)().lblMessage.Text)
                    End Sub)
         Dim task As DataRow = Query(database, "Select Status, DateEnd, PauseTime, Pauses From TaskExecution").Rows(0)
         Assert.Equal("Done", task("Status"))
