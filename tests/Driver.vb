@@ -93,30 +93,29 @@ Public Module Driver
     End Sub
 
     Public Function Query(database As String, sql As String, ParamArray values() As Object) As DataTable
-        Using connection As New SqliteConnection("Data Source=" & database & ";Version=3;Journal Mode=Wal")
-            connection.Open()
-            Using command As New SqliteCommand(sql, connection)
-                For Each value In values
-                    command.Parameters.Add(New SqliteParameter With {.Value = value})
-                Next
-                Dim table As New DataTable
-                table.Load(command.ExecuteReader())
-                Return table
-            End Using
-        End Using
+        Return WithCommand(database, sql, values, Function(command)
+                                                      Dim table As New DataTable
+                                                      table.Load(command.ExecuteReader())
+                                                      Return table
+                                                  End Function)
     End Function
 
     Public Sub Execute(database As String, sql As String, ParamArray values() As Object)
+        WithCommand(database, sql, values, Function(command) command.ExecuteNonQuery())
+    End Sub
+
+    ''' <summary>Runs use on the statement, its ? placeholders bound to values in order.</summary>
+    Private Function WithCommand(Of T)(database As String, sql As String, values() As Object, use As Func(Of SqliteCommand, T)) As T
         Using connection As New SqliteConnection("Data Source=" & database & ";Version=3;Journal Mode=Wal")
             connection.Open()
             Using command As New SqliteCommand(sql, connection)
                 For Each value In values
                     command.Parameters.Add(New SqliteParameter With {.Value = value})
                 Next
-                command.ExecuteNonQuery()
+                Return use(command)
             End Using
         End Using
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Starts the program's main window on the current database, past frmStartup's Continue, the
