@@ -259,18 +259,18 @@ Public Class cCategories
 
 
     ''' <summary>
-    ''' Matches on SubCategory alone, with no Category condition. Every row with that subcategory
-    ''' name is renamed, whatever category it sits under.
+    ''' Matches on SubCategory within its Category, so a subcategory of the same name under another
+    ''' category keeps its name.
     ''' </summary>
-    Public Sub sEditSubCategory(ByVal pCurrentSubCategory As String, ByVal pEditedSubCategory As String)
+    Public Sub sEditSubCategory(ByVal pCurrentSubCategory As String, ByVal pEditedSubCategory As String, ByVal pCategory As String)
         Dim vSQL As String = "Update SubCategories " & _
                       "Set SubCategory = ? " & _
-                      "Where SubCategory = ?"
+                      "Where SubCategory = ? And Category = ?"
 
         Using vcn As New OleDb.OleDbConnection(My.Settings.MaelstromConnectionString)
             vcn.Open()
             With New OleDb.OleDbCommand(vSQL, vcn)
-                Dim pms1, pms2 As OleDb.OleDbParameter
+                Dim pms1, pms2, pms3 As OleDb.OleDbParameter
 
                 pms1 = New OleDb.OleDbParameter
                 pms1.OleDbType = OleDb.OleDbType.WChar
@@ -281,10 +281,16 @@ Public Class cCategories
                 pms2.OleDbType = OleDb.OleDbType.WChar
                 pms2.Size = 100
                 pms2.Value = pEditedSubCategory
+
+                pms3 = New OleDb.OleDbParameter
+                pms3.OleDbType = OleDb.OleDbType.WChar
+                pms3.Size = 100
+                pms3.Value = pCategory
                 ' The new value goes in first for "Set", then the current value for "Where", since
                 ' the placeholders are positional.
                 .Parameters.Add(pms2)
                 .Parameters.Add(pms1)
+                .Parameters.Add(pms3)
 
                 .ExecuteNonQuery()
             End With
@@ -292,18 +298,18 @@ Public Class cCategories
     End Sub
 
     ''' <summary>
-    ''' Carries a subcategory rename into Projects. Like sEditSubCategory, it matches by name only,
-    ''' across all categories.
+    ''' Carries a subcategory rename into Projects. Like sEditSubCategory, it matches by name within
+    ''' the category.
     ''' </summary>
-    Public Sub sEditProjectSubCategory(ByVal pCurrentSubCategory As String, ByVal pEditedSubCategory As String)
+    Public Sub sEditProjectSubCategory(ByVal pCurrentSubCategory As String, ByVal pEditedSubCategory As String, ByVal pCategory As String)
         Dim vSQL As String = "Update Projects " & _
                       "Set SubCategory = ? " & _
-                      "Where SubCategory = ?"
+                      "Where SubCategory = ? And Category = ?"
 
         Using vcn As New OleDb.OleDbConnection(My.Settings.MaelstromConnectionString)
             vcn.Open()
             With New OleDb.OleDbCommand(vSQL, vcn)
-                Dim pms1, pms2 As OleDb.OleDbParameter
+                Dim pms1, pms2, pms3 As OleDb.OleDbParameter
 
                 pms1 = New OleDb.OleDbParameter
                 pms1.OleDbType = OleDb.OleDbType.WChar
@@ -314,8 +320,14 @@ Public Class cCategories
                 pms2.OleDbType = OleDb.OleDbType.WChar
                 pms2.Size = 100
                 pms2.Value = pEditedSubCategory
+
+                pms3 = New OleDb.OleDbParameter
+                pms3.OleDbType = OleDb.OleDbType.WChar
+                pms3.Size = 100
+                pms3.Value = pCategory
                 .Parameters.Add(pms2)
                 .Parameters.Add(pms1)
+                .Parameters.Add(pms3)
 
                 .ExecuteNonQuery()
             End With
@@ -323,17 +335,17 @@ Public Class cCategories
     End Sub
 
     ''' <summary>
-    ''' Carries a subcategory rename into ProjectTasks, matching by name only.
+    ''' Carries a subcategory rename into ProjectTasks, matching by name within the category.
     ''' </summary>
-    Public Sub sEditProjectTaskSubCategory(ByVal pCurrentSubCategory As String, ByVal pEditedSubCategory As String)
+    Public Sub sEditProjectTaskSubCategory(ByVal pCurrentSubCategory As String, ByVal pEditedSubCategory As String, ByVal pCategory As String)
         Dim vSQL As String = "Update ProjectTasks " & _
                       "Set SubCategory = ? " & _
-                      "Where SubCategory = ?"
+                      "Where SubCategory = ? And Category = ?"
 
         Using vcn As New OleDb.OleDbConnection(My.Settings.MaelstromConnectionString)
             vcn.Open()
             With New OleDb.OleDbCommand(vSQL, vcn)
-                Dim pms1, pms2 As OleDb.OleDbParameter
+                Dim pms1, pms2, pms3 As OleDb.OleDbParameter
 
                 pms1 = New OleDb.OleDbParameter
                 pms1.OleDbType = OleDb.OleDbType.WChar
@@ -344,8 +356,14 @@ Public Class cCategories
                 pms2.OleDbType = OleDb.OleDbType.WChar
                 pms2.Size = 100
                 pms2.Value = pEditedSubCategory
+
+                pms3 = New OleDb.OleDbParameter
+                pms3.OleDbType = OleDb.OleDbType.WChar
+                pms3.Size = 100
+                pms3.Value = pCategory
                 .Parameters.Add(pms2)
                 .Parameters.Add(pms1)
+                .Parameters.Add(pms3)
 
                 .ExecuteNonQuery()
             End With
@@ -353,17 +371,17 @@ Public Class cCategories
     End Sub
 
     ''' <summary>
-    ''' Carries a subcategory rename into TaskDefinition, matching by name only.
+    ''' Carries a subcategory rename into TaskDefinition, matching by name within the category.
     ''' </summary>
-    Public Sub sEditTaskDefinitionSubCategory(ByVal pCurrentSubCategory As String, ByVal pEditedSubCategory As String)
+    Public Sub sEditTaskDefinitionSubCategory(ByVal pCurrentSubCategory As String, ByVal pEditedSubCategory As String, ByVal pCategory As String)
         Dim vSQL As String = "Update TaskDefinition " & _
                       "Set SubCategory = ? " & _
-                      "Where SubCategory = ?"
+                      "Where SubCategory = ? And Category = ?"
 
         Using vcn As New OleDb.OleDbConnection(My.Settings.MaelstromConnectionString)
             vcn.Open()
             With New OleDb.OleDbCommand(vSQL, vcn)
-                Dim pms1, pms2 As OleDb.OleDbParameter
+                Dim pms1, pms2, pms3 As OleDb.OleDbParameter
 
                 pms1 = New OleDb.OleDbParameter
                 pms1.OleDbType = OleDb.OleDbType.WChar
@@ -374,8 +392,14 @@ Public Class cCategories
                 pms2.OleDbType = OleDb.OleDbType.WChar
                 pms2.Size = 100
                 pms2.Value = pEditedSubCategory
+
+                pms3 = New OleDb.OleDbParameter
+                pms3.OleDbType = OleDb.OleDbType.WChar
+                pms3.Size = 100
+                pms3.Value = pCategory
                 .Parameters.Add(pms2)
                 .Parameters.Add(pms1)
+                .Parameters.Add(pms3)
 
                 .ExecuteNonQuery()
             End With
@@ -383,17 +407,17 @@ Public Class cCategories
     End Sub
 
     ''' <summary>
-    ''' Carries a subcategory rename into TaskNames, matching by name only.
+    ''' Carries a subcategory rename into TaskNames, matching by name within the category.
     ''' </summary>
-    Public Sub sEditTaskNameSubCategory(ByVal pCurrentSubCategory As String, ByVal pEditedSubCategory As String)
+    Public Sub sEditTaskNameSubCategory(ByVal pCurrentSubCategory As String, ByVal pEditedSubCategory As String, ByVal pCategory As String)
         Dim vSQL As String = "Update TaskNames " & _
                       "Set SubCategory = ? " & _
-                      "Where SubCategory = ?"
+                      "Where SubCategory = ? And Category = ?"
 
         Using vcn As New OleDb.OleDbConnection(My.Settings.MaelstromConnectionString)
             vcn.Open()
             With New OleDb.OleDbCommand(vSQL, vcn)
-                Dim pms1, pms2 As OleDb.OleDbParameter
+                Dim pms1, pms2, pms3 As OleDb.OleDbParameter
 
                 pms1 = New OleDb.OleDbParameter
                 pms1.OleDbType = OleDb.OleDbType.WChar
@@ -404,8 +428,14 @@ Public Class cCategories
                 pms2.OleDbType = OleDb.OleDbType.WChar
                 pms2.Size = 100
                 pms2.Value = pEditedSubCategory
+
+                pms3 = New OleDb.OleDbParameter
+                pms3.OleDbType = OleDb.OleDbType.WChar
+                pms3.Size = 100
+                pms3.Value = pCategory
                 .Parameters.Add(pms2)
                 .Parameters.Add(pms1)
+                .Parameters.Add(pms3)
 
                 .ExecuteNonQuery()
             End With

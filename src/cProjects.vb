@@ -949,12 +949,13 @@ Public Class cProjects
     End Function
 
     Public Sub sEditProjectName(pCurrentProjectName As String,
-                                pEditedProjectName As String)
+                                pEditedProjectName As String,
+                                pCategory As String,
+                                pSubCategory As String)
 
-        ' This matches on Project alone, so every project with that name is renamed in every
-        ' Category and SubCategory.
+        ' The Category and SubCategory keep a project of the same name elsewhere as it is.
         Dim strSql = ("Update Projects Set Project = ? " &
-                      "Where Project = ?")
+                      "Where Project = ? And Category = ? And SubCategory = ?")
 
         Using conn = New OleDb.OleDbConnection(My.Settings.MaelstromConnectionString)
             conn.Open()
@@ -962,6 +963,8 @@ Public Class cProjects
 
             Dim paramProject As New OleDb.OleDbParameter
             Dim paramEdited As OleDb.OleDbParameter
+            Dim paramCategory As New OleDb.OleDbParameter
+            Dim paramSubCategory As New OleDb.OleDbParameter
 
             paramProject.OleDbType = OleDb.OleDbType.WChar
             paramProject.Size = 100
@@ -972,10 +975,20 @@ Public Class cProjects
             paramEdited.Size = 100
             paramEdited.Value = pEditedProjectName
 
+            paramCategory.OleDbType = OleDb.OleDbType.WChar
+            paramCategory.Size = 100
+            paramCategory.Value = pCategory
+
+            paramSubCategory.OleDbType = OleDb.OleDbType.WChar
+            paramSubCategory.Size = 100
+            paramSubCategory.Value = pSubCategory
+
             ' The new name binds to the SET placeholder and the current name to the WHERE
             ' placeholder, so the edited value is added first.
             cmd.Parameters.Add(paramEdited)
             cmd.Parameters.Add(paramProject)
+            cmd.Parameters.Add(paramCategory)
+            cmd.Parameters.Add(paramSubCategory)
 
             cmd.ExecuteNonQuery()
         End Using
@@ -987,10 +1000,12 @@ Public Class cProjects
     ''' or tasks stop matching their project.
     ''' </summary>
     Public Sub sEditProjectTaskProjectName(pCurrentProjectName As String,
-                                pEditedProjectName As String)
+                                pEditedProjectName As String,
+                                pCategory As String,
+                                pSubCategory As String)
 
         Dim strSql = ("Update ProjectTasks Set Project = ? " &
-                     "Where Project = ?")
+                     "Where Project = ? And Category = ? And SubCategory = ?")
 
         Using conn = New OleDb.OleDbConnection(My.Settings.MaelstromConnectionString)
             conn.Open()
@@ -998,6 +1013,8 @@ Public Class cProjects
 
             Dim paramProject As New OleDb.OleDbParameter
             Dim paramEdited As OleDb.OleDbParameter
+            Dim paramCategory As New OleDb.OleDbParameter
+            Dim paramSubCategory As New OleDb.OleDbParameter
 
             paramProject.OleDbType = OleDb.OleDbType.WChar
             paramProject.Size = 100
@@ -1008,8 +1025,18 @@ Public Class cProjects
             paramEdited.Size = 100
             paramEdited.Value = pEditedProjectName
 
+            paramCategory.OleDbType = OleDb.OleDbType.WChar
+            paramCategory.Size = 100
+            paramCategory.Value = pCategory
+
+            paramSubCategory.OleDbType = OleDb.OleDbType.WChar
+            paramSubCategory.Size = 100
+            paramSubCategory.Value = pSubCategory
+
             cmd.Parameters.Add(paramEdited)
             cmd.Parameters.Add(paramProject)
+            cmd.Parameters.Add(paramCategory)
+            cmd.Parameters.Add(paramSubCategory)
 
             cmd.ExecuteNonQuery()
         End Using
@@ -1330,9 +1357,8 @@ Public Class cProjects
             End While
             mDataReader.Close()
         End Using
-        ' Only the time of day is returned, as in fnGetTaskStartTime. Callers need
-        ' fnGetTaskStart's date to rebuild a full moment.
-        Return _dtmPauseStart.ToLongTimeString
+        ' The date and the time of day are both returned, so a pause can be measured across days.
+        Return _dtmPauseStart
     End Function
 
     ''' <summary>

@@ -489,9 +489,8 @@ Public Class cTaskExecution
     End Function
 
     ''' <summary>
-    ''' Returns only the time of day of DateStart. The date part is dropped by the round trip
-    ''' through ToLongTimeString. A DateStart of any day at 14:05:30 comes back as 14:05:30 with no
-    ''' day attached. With no matching row, the unset Date yields midnight.
+    ''' Returns DateStart, the day the task was started. With no matching row, the result is the
+    ''' unset Date.
     ''' </summary>
     Function fnGetTaskStart(pTaskID As Double) As Date
         Dim mSQLstring As String
@@ -519,8 +518,7 @@ Public Class cTaskExecution
             mReader.Close()
 
         End Using
-        ' Converting back from the long time string keeps hours, minutes and seconds only.
-        Return CDate(mResult.ToLongTimeString)
+        Return mResult
     End Function
 
     ''' <summary>
@@ -1115,8 +1113,8 @@ Public Class cTaskExecution
     End Sub
 
     ''' <summary>
-    ''' Writes both values exactly as passed. fnGetTaskStart and fnGetTaskStartTime read back only
-    ''' their time of day.
+    ''' Writes both values exactly as passed. fnGetTaskStart reads back the date and
+    ''' fnGetTaskStartTime only the time of day.
     ''' </summary>
     Sub sUpdateTaskStartDate(pTaskID As Double, pDateStart As Date, pStartTime As Date)
         Dim mSQLstring As String

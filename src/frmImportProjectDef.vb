@@ -147,9 +147,8 @@ Public Class frmImportProjectDef
                 'Adds the project task to the new project
                 pProjects.sInsertNewProjectTask(intNewProjectID, strProject, strProjectTask, strCategory, strSubCategory, _
                                                 intDays, intHours, intMinutes, "Idle", strPriority, intTaskOrder)
-                ' The new TaskID is found again by project ID and task name. Two open tasks with
-                ' the same name can therefore resolve to one ID, and the notes and list items of
-                ' both land on that task.
+                ' The new TaskID is found again by project ID and task name: the row just inserted
+                ' is the newest of that name, so the notes and list items land on it.
                 intTaskID = CInt(fnGetProjectTaskID(intNewProjectID, strProjectTask))
                 'Processes the project task notes
                 sGetProjectTasksNotes(intOldProjectID, intOldTaskID, intNewProjectID, intTaskID, strProjectTask)
@@ -161,13 +160,12 @@ Public Class frmImportProjectDef
     End Sub
 
     ''' <summary>
-    ''' Returns 0 when no row matches. With several matches it keeps whichever row the reader
-    ''' returns last.
+    ''' Returns 0 when no row matches. With several matches it keeps the newest, the highest TaskID.
     ''' </summary>
     Private Function fnGetProjectTaskID(ByVal pProjectID As Long, ByVal pProjectTask As String) As Long
         Dim strSQL As String
         Dim lngTaskID As Long = 0
-        strSQL = "Select TaskID From ProjectTasks Where ProjectID = ? And ProjectTask = ?"
+        strSQL = "Select TaskID From ProjectTasks Where ProjectID = ? And ProjectTask = ? Order By TaskID"
 
         Using OleDBConn As New OleDbConnection(My.Settings.MaelstromConnectionString)
             OleDBConn.Open()

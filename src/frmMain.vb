@@ -804,8 +804,7 @@ Public Class frmMain
             Dim datTaskStartTime As Date
             datTaskStartTime = TimeOfDay
             ' The round trip through ToLongTimeString keeps only the time of day on the base date
-            ' and drops fractions of a second. Every duration in this form is a DateDiff between
-            ' two values reduced this way, so only clock times are compared.
+            ' and drops fractions of a second. The start date is stored beside it, in DateStart.
             datTaskStartTime = datTaskStartTime.ToLongTimeString
             clsTask.sChangeStatus("Started", intTaskID)
             clsTask.sUpdateTaskStartDate(intTaskID, Date.Today.ToShortDateString, datTaskStartTime)
@@ -814,11 +813,9 @@ Public Class frmMain
 
             Dim datPauseStart As Date, datResumeTime As Date
             datPauseStart = clsTask.fnGetTaskPauseStart(intTaskID)
-            datPauseStart = datPauseStart.ToLongTimeString
-            datResumeTime = TimeOfDay
-            datResumeTime = datResumeTime.ToLongTimeString
+            datResumeTime = Now
             Dim intSeconds As Integer, intMinutes As Integer, intHours As Integer
-            ' Pause length is the clock difference from the stored pause start to now. Example:
+            ' Pause length is the time from the stored pause start, date included, to now. Example:
             ' paused 10:15:00, resumed 11:20:30 gives 3,930 s, split below into 1 h 5 min 30 s.
             intSeconds = DateDiff(DateInterval.Second, datPauseStart, datResumeTime)
             intMinutes = 0
@@ -843,9 +840,8 @@ Public Class frmMain
             btnStart.Text = "Pause"
         ElseIf btnStart.Text = "Pause" Then 'here we pause and start something we can't get to immediately
             Dim datPauseTime As Date
-            datPauseTime = TimeOfDay
-            datPauseTime = datPauseTime.ToLongTimeString
-            ' The pause time is saved before the excuse dialog opens. ShowDialog is modal, so the
+            datPauseTime = Now
+            ' The pause time is saved with its date before the excuse dialog opens. ShowDialog is modal, so the
             ' refresh below waits until the dialog closes.
             clsTask.sTaskPausing("Paused", datPauseTime, intTaskID)
             btnStart.Text = "Resume"
@@ -1015,17 +1011,15 @@ Public Class frmMain
 
     End Sub
     ''' <summary>
-    ''' Measures the clock time from the stored pause start to now, split into hours, minutes and
-    ''' seconds.
+    ''' Measures the time from the stored pause start, date included, to now, split into hours,
+    ''' minutes and seconds.
     ''' </summary>
     Private Sub sProjectTaskWasPaused(ByVal intTaskID As Double)
         Dim datTaskPauseDate As Date, datTaskPauseTime As Date
         Dim clsProject As New cProjects
 
         datTaskPauseTime = clsProject.fnGetTaskPauseStart(intTaskID)
-        datTaskPauseTime = datTaskPauseTime.ToLongTimeString
-        Dim datCurrentTime As Date = TimeOfDay
-        datCurrentTime = datCurrentTime.ToLongTimeString
+        Dim datCurrentTime As Date = Now
         Dim intSeconds As Integer, intMinutes As Integer, intHours As Integer
 
         intSeconds = DateDiff(DateInterval.Second, datTaskPauseTime, datCurrentTime)
@@ -1325,10 +1319,10 @@ Public Class frmMain
         datTimeNow = TimeOfDay
         datTaskStartTime = datTaskStartTime.ToLongTimeString
         datTimeNow = datTimeNow.ToLongTimeString
-        ' Total is the clock difference from start time to now; elapsed is total minus stored
+        ' Total is the time from the start date and time to now; elapsed is total minus stored
         ' pause. Example: start 09:00:00, now 10:30:00, pause 600 s gives total 5,400 s "1 hr 30
         ' mins" and elapsed 4,800 s "1 hr 20 mins".
-        Dim intTotalSeconds As Integer = DateDiff(DateInterval.Second, datTaskStartTime, datTimeNow)
+        Dim intTotalSeconds As Integer = DateDiff(DateInterval.Second, datTaskStartDate.Add(datTaskStartTime.TimeOfDay), datToday.Add(datTimeNow.TimeOfDay))
         Dim strTotalString As String = fnGetTotalTimeString(intTotalSeconds)
         Dim intElapsed As Integer = intTotalSeconds - intPauseSeconds
         Dim strElapsed As String = fnGetTotalTimeString(intElapsed)
@@ -1398,6 +1392,13 @@ Public Class frmMain
             blnAns = False
         End If
         If blnAns = False Then Exit Sub
+        ' A running project is stopped first, as Stop does, so its running tasks are stopped with
+        ' their time added and its execution window closes. The refresh there moves intProjectID.
+        If btnProjectStart.Text = "Stop" Then
+            Dim intDoneProjectID As Integer = intProjectID
+            sManageProjectExecution()
+            intProjectID = intDoneProjectID
+        End If
         Dim clsProject As New cProjects
         Dim datProjectEndTime As Date = TimeOfDay
         datProjectEndTime = datProjectEndTime.ToLongTimeString

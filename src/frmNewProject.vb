@@ -380,6 +380,12 @@ Public Class frmNewProject
                 cls = New cProjects
                 If btnNewTasks.Text = "Save Changes" Then
                     strEditedTaskName = txtTasks.Text
+                    ' A new name that another task of this project has already is not taken, which
+                    ' keeps names unique for sorting and deleting by name; the rest of the edit is.
+                    If strEditedTaskName <> strCurrentTaskName AndAlso _
+                       cls.fnProjectTaskExists(strEditedTaskName, cboProjects.Text, cboCategories.Text, cboSubCategories.Text) > 0 Then
+                        strEditedTaskName = strCurrentTaskName
+                    End If
                     cls.sUpdateProjectTask(intProjectID, strCurrentTaskName, strEditedTaskName, _
                                            CInt(txtDays.Text), CInt(txtHours.Text), CInt(txtMinutes.Text), cboTaskPriority.Text)
                     'If the name of the task was changed, rebuild the task list.
@@ -694,11 +700,11 @@ Public Class frmNewProject
         strEditedSubCategoryName = InputBox("Enter the edited Sub-Category Name", "")
         If Len(strEditedSubCategoryName) > 0 Then
             cls = New cCategories
-            cls.sEditSubCategory(strOriginalSubCategoryName, strEditedSubCategoryName)
-            cls.sEditProjectSubCategory(strOriginalSubCategoryName, strEditedSubCategoryName)
-            cls.sEditProjectTaskSubCategory(strOriginalSubCategoryName, strEditedSubCategoryName)
-            cls.sEditTaskDefinitionSubCategory(strOriginalSubCategoryName, strEditedSubCategoryName)
-            cls.sEditTaskNameSubCategory(strOriginalSubCategoryName, strEditedSubCategoryName)
+            cls.sEditSubCategory(strOriginalSubCategoryName, strEditedSubCategoryName, cboCategories.Text)
+            cls.sEditProjectSubCategory(strOriginalSubCategoryName, strEditedSubCategoryName, cboCategories.Text)
+            cls.sEditProjectTaskSubCategory(strOriginalSubCategoryName, strEditedSubCategoryName, cboCategories.Text)
+            cls.sEditTaskDefinitionSubCategory(strOriginalSubCategoryName, strEditedSubCategoryName, cboCategories.Text)
+            cls.sEditTaskNameSubCategory(strOriginalSubCategoryName, strEditedSubCategoryName, cboCategories.Text)
             Call sGetSubCategories(cboCategories.Text)
             cboSubCategories.Text = strEditedSubCategoryName
             cboSubCategories.Focus()
@@ -713,8 +719,8 @@ Public Class frmNewProject
         strEditedProjectName = InputBox("Enter the edited Project Name", "")
         If Len(strEditedProjectName) > 0 Then
             cls = New cProjects
-            cls.sEditProjectName(strOriginalProjectName, strEditedProjectName)
-            cls.sEditProjectTaskProjectName(strOriginalProjectName, strEditedProjectName)
+            cls.sEditProjectName(strOriginalProjectName, strEditedProjectName, cboCategories.Text, cboSubCategories.Text)
+            cls.sEditProjectTaskProjectName(strOriginalProjectName, strEditedProjectName, cboCategories.Text, cboSubCategories.Text)
             Call sGetProjects(cboCategories.Text, cboSubCategories.Text)
             cboProjects.Text = strEditedProjectName
             cboProjects.Focus()
@@ -744,10 +750,15 @@ Public Class frmNewProject
         End If
     End Sub
     ''' <summary>
-    ''' Any key released while the button has focus runs the same routine as a click.
+    ''' Any other key released while the button has focus runs the same routine as a click. Enter
+    ''' and Space already click the button, and Tab with Shift only brings the focus to it.
     ''' </summary>
     Private Sub btnNewTasks_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles btnNewTasks.KeyUp
-        sbtnNewTaskRoutines()
+        Select Case e.KeyCode
+            Case Keys.Return, Keys.Space, Keys.Tab, Keys.ShiftKey
+            Case Else
+                sbtnNewTaskRoutines()
+        End Select
     End Sub
 
     Private Sub btnDeleteProject_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteProject.Click
@@ -845,6 +856,9 @@ Public Class frmNewProject
             btnNewTasks.Enabled = True
             btnDelete.Enabled = False
             lstProjectTasks.SelectedIndex = -1
+            ' A task picked without a second click is let go, so the next sort starts a new move.
+            strMovingTask = ""
+            intMovingTaskIndex = -1
             txtTasks.ReadOnly = False
             txtDays.ReadOnly = False
             txtHours.ReadOnly = False

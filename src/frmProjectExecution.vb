@@ -123,6 +123,7 @@ Public Class frmProjectExecution
         intTotalTimeSeconds = intTotalSecs
         If intTotalTimeMinutes > 0 Then intTotalTimeSeconds += (intTotalTimeMinutes * 60)
         If intTotalTimeHours > 0 Then intTotalTimeSeconds += (intTotalTimeHours * 3600)
+        If intTotalTimeDays > 0 Then intTotalTimeSeconds += (intTotalTimeDays * 86400)
         If intTotalSecs > 59 Then
             intTotalTimeMinutes += intTotalSecs \ 60
             intTotalSecs = intTotalSecs Mod 60
@@ -225,11 +226,8 @@ Public Class frmProjectExecution
                 btnProjectTaskStart.Text = "Pause"
             Else
                 dtNewPauseStart = objProjects.fnGetTaskPauseStart(intTaskID)
-                ' Both ends are cut down to time of day by converting through strings, so DateDiff
-                ' measures within a single calendar day.
-                dtNewPauseStart = dtNewPauseStart.ToLongTimeString
-                dtNewPauseEnd = TimeOfDay
-                dtNewPauseEnd = dtNewPauseEnd.ToLongTimeString
+                ' Both ends keep their dates, so a pause that runs past midnight is measured whole.
+                dtNewPauseEnd = Now
                 ' Example: paused at 10:15:20 and resumed at 11:17:45 gives 3745 seconds, stored
                 ' as 1 hour, 2 minutes and 25 seconds.
                 intNewPauseSeconds = DateDiff(DateInterval.Second, dtNewPauseStart, dtNewPauseEnd)
@@ -249,10 +247,9 @@ Public Class frmProjectExecution
             End If
             '******************************************************************************************************************************
         ElseIf btnProjectTaskStart.Text = "Pause" Then
-            dtTaskTime = TimeOfDay
-            dtTaskTime = dtTaskTime.ToLongTimeString
-            ' The pause is recorded before the reason dialog opens, so it is saved whatever the
-            ' user does in the dialog.
+            dtTaskTime = Now
+            ' The pause is recorded, date included, before the reason dialog opens, so it is saved
+            ' whatever the user does in the dialog.
             objProjects.sTaskPausing("Paused", dtTaskTime, intTaskID)
             btnProjectTaskStart.Text = "Resume"
             Dim objExcuses As New frmExcuses

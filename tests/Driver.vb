@@ -79,6 +79,11 @@ Public Module Driver
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Releases a key on a control, as the end of a key press on it does.</summary>
+    Public Sub ReleaseKey(control As Control, key As Keys)
+        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {New KeyEventArgs(key)})
+    End Sub
+
     Public Function Find(Of T As Control)(parent As Control, name As String) As T
         Return CType(parent.Controls.Find(name, True).Single(), T)
     End Function
@@ -91,6 +96,11 @@ Public Module Driver
     Public Sub ClickText(form As Form, text As String)
         form.Controls.OfType(Of Button)().Single(Function(b) b.Text.Replace("&", "") = text).PerformClick()
     End Sub
+
+    ''' <summary>A moment as the database holds it.</summary>
+    Public Function Stamp(moment As Date) As String
+        Return moment.ToString("yyyy-MM-dd HH:mm:ss")
+    End Function
 
     Public Function Query(database As String, sql As String, ParamArray values() As Object) As DataTable
         Return WithCommand(database, sql, values, Function(command)

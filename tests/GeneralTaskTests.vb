@@ -94,14 +94,19 @@ Public Class GeneralTaskTests
                                  Sub() main.btnStart.PerformClick())
                        Assert.Equal("Resume", main.btnStart.Text)
                        Assert.False(main.btnDone.Enabled)
+                       ' A pause begun yesterday counts whole.
+                       Execute(database, "Update TaskExecution Set PauseStart = ?", Stamp(Date.Now.AddHours(-25)))
                        main.btnStart.PerformClick()
                        Assert.Equal("Pause", main.btnStart.Text)
                        Assert.True(main.btnDone.Enabled)
-                       Execute(database, "Update TaskExecution Set StartTime = ?, PauseSeconds = 90, PauseMinutes = 1, PauseHours = 0",
-                               "0001-01-01 " & Date.Now.AddMinutes(-10).ToString("HH:mm:ss"))
+                       Assert.Equal(25L, Query(database, "Select PauseHours From TaskExecution").Rows(0)(0))
+                       ' So does a start yesterday.
+                       Dim started As Date = Date.Now.AddMinutes(-10).AddDays(-1)
+                       Execute(database, "Update TaskExecution Set DateStart = ?, StartTime = ?, PauseSeconds = 90, PauseMinutes = 1, PauseHours = 0",
+                               Stamp(started.Date), "0001-01-01 " & started.ToString("HH:mm:ss"))
                        main.btnDone.PerformClick()
                        Assert.True(main.lblNoTasks.Visible)
-                       Assert.Matches("^The task took  7 mins 3\d secs to complete\.$", OpenForm(Of frmMessage)().lblMessage.Text)
+                       Assert.Matches("^The task took 24 hrs 7 mins 3\d secs to complete\.$", OpenForm(Of frmMessage)().lblMessage.Text)
                    End Sub)
         Dim task As DataRow = Query(database, "Select Status, DateEnd, PauseTime, Pauses From TaskExecution").Rows(0)
         Assert.Equal("Done", task("Status"))

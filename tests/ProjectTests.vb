@@ -16,6 +16,15 @@ Public Class ProjectTests
         Return definition
     End Function
 
+    ''' <summary>Pauses with the button, giving an excuse in the dialog that opens.</summary>
+    Private Shared Sub PauseWithExcuse(button As Button)
+        Answering(Sub(dialog)
+                      TypeInto(CType(dialog, frmExcuses).txtExcuse, "Waiting on parts")
+                      CType(dialog, frmExcuses).btnOK.PerformClick()
+                  End Sub,
+                  Sub() button.PerformClick())
+    End Sub
+
     Private Shared Function Tasks(database As String, projectID As Integer) As String()
         Return Query(database, "Select ProjectTask From ProjectTasks Where ProjectID = ? Order By TaskOrder", projectID).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()).ToArray()
     End Function
@@ -27,15 +36,29 @@ Public Class ProjectTests
                        Dim main As frmMain = StartMain()
                        Dim definition As frmNewProject = DefineProject(main, "Launch", "Plan", "Build", "Ship", "")
                        Assert.Equal({"Plan", "Build", "Ship"}, definition.lstProjectTasks.Items.Cast(Of String))
-                       definition.btnTaskOrder.PerformClick()
-                       definition.lstProjectTasks.SelectedIndex = 0
-                       ClickOn(definition.lstProjectTasks)
-                       definition.lstProjectTasks.SelectedIndex = 2
-                       ClickOn(definition.lstProjectTasks)
-                       definition.btnTaskOrder.PerformClick()
-                       definition.lstProjectTasks.SelectedIndex = definition.lstProjectTasks.Items.IndexOf("Build")
-                       ClickOn(definition.lstProjectTasks)
+                       Dim pick = Sub(index As Integer)
+                                      definition.lstProjectTasks.SelectedIndex = index
+                                      ClickOn(definition.lstProjectTasks)
+                                  End Sub
+                       Dim sort = Sub() definition.btnTaskOrder.PerformClick()
+                       sort() : pick(0) : pick(2) : sort()
+                       ' A task picked alone is let go when sorting ends.
+                       sort() : pick(2) : sort()
+                       sort() : pick(0) : pick(1) : sort()
+                       Assert.Equal({"Ship", "Build", "Plan"}, definition.lstProjectTasks.Items.Cast(Of String))
+                       pick(definition.lstProjectTasks.Items.IndexOf("Build"))
                        Assert.Equal("Edit Task", definition.btnNewTasks.Text)
+                       ' Tabbing onto the button does nothing, and Enter on it runs it once.
+                       ReleaseKey(definition.btnNewTasks, Keys.Tab)
+                       Assert.Equal("Edit Task", definition.btnNewTasks.Text)
+                       definition.btnNewTasks.PerformClick()
+                       ReleaseKey(definition.btnNewTasks, Keys.Return)
+                       Assert.Equal("Save Changes", definition.btnNewTasks.Text)
+                       ' Another task's name is not taken by an edit.
+                       TypeInto(definition.txtTasks, "Ship")
+                       definition.btnNewTasks.PerformClick()
+                       Assert.Equal({"Ship", "Build", "Plan"}, Tasks(database, 1))
+                       pick(definition.lstProjectTasks.Items.IndexOf("Build"))
                        Answering(Sub(dialog) ClickText(dialog, "Yes"), Sub() definition.btnDelete.PerformClick())
                        Answering(Sub(dialog)
                                      dialog.Controls.OfType(Of TextBox)().Single().Text = "Launch Two"
@@ -47,6 +70,32 @@ Public Class ProjectTests
         Assert.Equal({"Ship", "Plan"}, Tasks(database, 1))
         Assert.Equal(2, Query(database, "Select * From ProjectTasks Where Project = 'Launch Two'").Rows.Count)
         Assert.Equal({1L, 2L}, Query(database, "Select TaskOrder From ProjectTasks Order By TaskOrder").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+    End Sub
+
+    <Fact>
+    Public Sub RenamingASubCategoryOrProjectLeavesTheSameNamesElsewhere()
+        Dim database As String = NewDatabase()
+        OnUiThread(Sub()
+                       Dim main As frmMain = StartMain()
+                       Execute(database, "Insert Into SubCategories (SubCategory, Category) Values ('Site', 'Home')")
+                       Execute(database, "Insert Into Projects (Project, Category, SubCategory) Values ('Launch', 'Home', 'Site')")
+                       Execute(database, "Insert Into ProjectTasks (ProjectID, Project, ProjectTask, Category, SubCategory) Values (1, 'Launch', 'Dig', 'Home', 'Site')")
+                       Execute(database, "Insert Into TaskDefinition (Task, Category, SubCategory) Values ('Weed', 'Home', 'Site')")
+                       Execute(database, "Insert Into TaskNames (TaskName, Category, SubCategory) Values ('Weed', 'Home', 'Site')")
+                       Dim definition As frmNewProject = DefineProject(main, "Launch", "Plan")
+                       For Each edit In {({"btnEditProjectName", "Launch Two"}), ({"btnEditSubCategory", "Yard"})}
+                           Answering(Sub(dialog)
+                                         dialog.Controls.OfType(Of TextBox)().Single().Text = edit(1)
+                                         ClickText(dialog, "OK")
+                                     End Sub, Sub() Click(definition, edit(0)))
+                       Next
+                   End Sub)
+        For Each table In {"Projects", "ProjectTasks"}
+            Assert.Equal({"Home Site Launch", "Work Yard Launch Two"}, Query(database, "Select Category || ' ' || SubCategory || ' ' || Project From " & table & " Order By Category").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()))
+        Next
+        For Each table In {"SubCategories", "TaskDefinition", "TaskNames"}
+            Assert.Equal({"Home Site"}, Query(database, "Select Category || ' ' || SubCategory From " & table & " Where Category = 'Home'").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()))
+        Next
     End Sub
 
     <Fact>
@@ -63,11 +112,7 @@ Public Class ProjectTests
                        Assert.Equal({"B1", "B2"}, execution.dgvProjectTasks.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value))
                        SelectRow(execution.dgvProjectTasks, 1)
                        execution.btnProjectTaskStart.PerformClick()
-                       Answering(Sub(dialog)
-                                     TypeInto(CType(dialog, frmExcuses).txtExcuse, "Waiting on parts")
-                                     CType(dialog, frmExcuses).btnOK.PerformClick()
-                                 End Sub,
-                                 Sub() execution.btnProjectTaskStart.PerformClick())
+                       PauseWithExcuse(execution.btnProjectTaskStart)
                        SelectRow(execution.dgvProjectTasks, 1)
                        TypeInto(execution.txtNote, "Call the suplier")
                        execution.btnAdd.PerformClick()
@@ -112,8 +157,16 @@ Public Class ProjectTests
                        SelectRow(execution.dgvProjectTasks, 0)
                        TypeInto(execution.txtNote, "Poured the base")
                        execution.btnAdd.PerformClick()
+                       ' A pause begun yesterday and a start two days ago count whole.
+                       PauseWithExcuse(execution.btnProjectTaskStart)
+                       Execute(database, "Update ProjectTasks Set PauseStart = ? Where TaskID = 1", Stamp(Date.Now.AddHours(-25)))
+                       SelectRow(execution.dgvProjectTasks, 0)
+                       execution.btnProjectTaskStart.PerformClick()
+                       Assert.Equal(25L, Query(database, "Select PauseHours From ProjectTasks Where TaskID = 1").Rows(0)(0))
+                       Execute(database, "Update ProjectTasks Set DateOnResume = ?, TimeOnResume = ? Where TaskID = 1", Stamp(Date.Today.AddDays(-2)), Stamp(Date.Now))
+                       SelectRow(execution.dgvProjectTasks, 0)
                        execution.btnProjectTaskDone.PerformClick()
-                       Assert.StartsWith("The task took", OpenForm(Of frmMessage)().lblMessage.Text)
+                       Assert.Matches("^The task took 2[23] hrs", OpenForm(Of frmMessage)().lblMessage.Text)
                        Assert.Equal({"G2"}, execution.dgvProjectTasks.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value))
                        SelectRow(main.dgvProjects, 0)
                        main.btnProjectStart.PerformClick()
@@ -121,11 +174,19 @@ Public Class ProjectTests
                        Assert.Equal("Resume", main.btnProjectStart.Text)
                        SelectRow(main.dgvProjects, 0)
                        main.btnProjectStart.PerformClick()
-                       Assert.True(OpenForm(Of frmProjectExecution)().Visible)
+                       execution = OpenForm(Of frmProjectExecution)()
+                       Assert.True(execution.Visible)
+                       SelectRow(execution.dgvProjectTasks, 0)
+                       execution.btnProjectTaskStart.PerformClick()
+                       PauseWithExcuse(execution.btnProjectTaskStart)
+                       Execute(database, "Update ProjectTasks Set PauseStart = ? Where TaskID = 2", Stamp(Date.Now.AddHours(-25)))
                        SelectRow(main.dgvProjects, 0)
                        Answering(Sub(dialog) ClickText(dialog, "No"), Sub() main.btnProjectDone.PerformClick())
                        Assert.Equal("Resumed", Query(database, "Select Status From Projects").Rows(0)(0))
+                       ' Done on a running project stops its tasks, adding their time, and closes its window.
                        Answering(Sub(dialog) ClickText(dialog, "Yes"), Sub() main.btnProjectDone.PerformClick())
+                       Assert.True(execution.IsDisposed)
+                       Assert.Equal({"Stopped", "25"}, Query(database, "Select Status, PauseHours From ProjectTasks Where TaskID = 2").Rows(0).ItemArray.Select(Function(v) v.ToString()))
                        Assert.True(main.lblNoProjects.Visible)
                        Assert.StartsWith("The project took", OpenForm(Of frmMessage)().lblMessage.Text)
                        main.CompletedToolStripMenuItem.PerformClick()
