@@ -841,8 +841,8 @@ Public Class frmMain
         ElseIf btnStart.Text = "Pause" Then 'here we pause and start something we can't get to immediately
             Dim datPauseTime As Date
             datPauseTime = Now
-            ' The pause time is saved with its date before the excuse dialog opens. ShowDialog is modal, so the
-            ' refresh below waits until the dialog closes.
+            ' The pause time is saved, date included, before the excuse dialog opens. ShowDialog is
+            ' modal, so the refresh below waits until the dialog closes.
             clsTask.sTaskPausing("Paused", datPauseTime, intTaskID)
             btnStart.Text = "Resume"
             Dim frmExcuses As New frmExcuses
