@@ -97,6 +97,15 @@ Public Module Driver
         form.Controls.OfType(Of Button)().Single(Function(b) b.Text.Replace("&", "") = text).PerformClick()
     End Sub
 
+    ''' <summary>Pauses with the button, giving the excuse in the dialog that opens.</summary>
+    Public Sub PauseWithExcuse(button As Button, excuse As String)
+        Answering(Sub(dialog)
+                      TypeInto(CType(dialog, frmExcuses).txtExcuse, excuse)
+                      CType(dialog, frmExcuses).btnOK.PerformClick()
+                  End Sub,
+                  Sub() button.PerformClick())
+    End Sub
+
     ''' <summary>A moment as the database holds it.</summary>
     Public Function Stamp(moment As Date) As String
         Return moment.ToString("yyyy-MM-dd HH:mm:ss")

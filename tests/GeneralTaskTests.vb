@@ -87,11 +87,7 @@ Public Class GeneralTaskTests
                        main.btnStart.PerformClick()
                        Assert.Equal("Pause", main.btnStart.Text)
                        Assert.Equal("Started", Query(database, "Select Status From TaskExecution").Rows(0)(0))
-                       Answering(Sub(dialog)
-                                     TypeInto(CType(dialog, frmExcuses).txtExcuse, "Phone rang")
-                                     CType(dialog, frmExcuses).btnOK.PerformClick()
-                                 End Sub,
-                                 Sub() main.btnStart.PerformClick())
+                       PauseWithExcuse(main.btnStart, "Phone rang")
                        Assert.Equal("Resume", main.btnStart.Text)
                        Assert.False(main.btnDone.Enabled)
                        ' A pause begun yesterday counts whole.
@@ -121,10 +117,10 @@ Public Class GeneralTaskTests
     Public Sub TheStartSweepsMarkOldOpenRowsIncomplete()
         Dim database As String = NewDatabase()
         OnUiThread(Sub() StartMain())
-        Dim lastDecember As String = Date.Today.AddMonths(-12).ToString("yyyy-MM-dd 00:00:00")
-        Dim aWeekAgo As String = Date.Today.AddDays(-7).ToString("yyyy-MM-dd 00:00:00")
-        Dim yesterday As String = Date.Today.AddDays(-1).ToString("yyyy-MM-dd 00:00:00")
-        Dim today As String = Date.Today.ToString("yyyy-MM-dd 00:00:00")
+        Dim lastDecember As String = Stamp(Date.Today.AddMonths(-12))
+        Dim aWeekAgo As String = Stamp(Date.Today.AddDays(-7))
+        Dim yesterday As String = Stamp(Date.Today.AddDays(-1))
+        Dim today As String = Stamp(Date.Today)
         For Each row In {({"Monthly on...", lastDecember}), ({"Weekly on...", aWeekAgo}), ({"Daily beginning...", yesterday}), ({"Weekly on...", today})}
             Execute(database, "Insert Into TaskExecution (Task, Frequency, FrequencyDate) Values (?, ?, ?)", row(0) & " " & row(1), row(0), row(1))
         Next

@@ -16,15 +16,6 @@ Public Class ProjectTests
         Return definition
     End Function
 
-    ''' <summary>Pauses with the button, giving an excuse in the dialog that opens.</summary>
-    Private Shared Sub PauseWithExcuse(button As Button)
-        Answering(Sub(dialog)
-                      TypeInto(CType(dialog, frmExcuses).txtExcuse, "Waiting on parts")
-                      CType(dialog, frmExcuses).btnOK.PerformClick()
-                  End Sub,
-                  Sub() button.PerformClick())
-    End Sub
-
     Private Shared Function Tasks(database As String, projectID As Integer) As String()
         Return Query(database, "Select ProjectTask From ProjectTasks Where ProjectID = ? Order By TaskOrder", projectID).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()).ToArray()
     End Function
@@ -112,7 +103,7 @@ Public Class ProjectTests
                        Assert.Equal({"B1", "B2"}, execution.dgvProjectTasks.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value))
                        SelectRow(execution.dgvProjectTasks, 1)
                        execution.btnProjectTaskStart.PerformClick()
-                       PauseWithExcuse(execution.btnProjectTaskStart)
+                       PauseWithExcuse(execution.btnProjectTaskStart, "Waiting on parts")
                        SelectRow(execution.dgvProjectTasks, 1)
                        TypeInto(execution.txtNote, "Call the suplier")
                        execution.btnAdd.PerformClick()
@@ -158,7 +149,7 @@ Public Class ProjectTests
                        TypeInto(execution.txtNote, "Poured the base")
                        execution.btnAdd.PerformClick()
                        ' A pause begun yesterday and a start two days ago count whole.
-                       PauseWithExcuse(execution.btnProjectTaskStart)
+                       PauseWithExcuse(execution.btnProjectTaskStart, "Waiting on parts")
                        Execute(database, "Update ProjectTasks Set PauseStart = ? Where TaskID = 1", Stamp(Date.Now.AddHours(-25)))
                        SelectRow(execution.dgvProjectTasks, 0)
                        execution.btnProjectTaskStart.PerformClick()
@@ -178,7 +169,7 @@ Public Class ProjectTests
                        Assert.True(execution.Visible)
                        SelectRow(execution.dgvProjectTasks, 0)
                        execution.btnProjectTaskStart.PerformClick()
-                       PauseWithExcuse(execution.btnProjectTaskStart)
+                       PauseWithExcuse(execution.btnProjectTaskStart, "Waiting on parts")
                        Execute(database, "Update ProjectTasks Set PauseStart = ? Where TaskID = 2", Stamp(Date.Now.AddHours(-25)))
                        SelectRow(main.dgvProjects, 0)
                        Answering(Sub(dialog) ClickText(dialog, "No"), Sub() main.btnProjectDone.PerformClick())

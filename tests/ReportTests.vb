@@ -8,7 +8,7 @@ Public Class ReportTests
     End Function
 
     Private Shared Function Day(offset As Integer) As String
-        Return Date.Today.AddDays(offset).ToString("yyyy-MM-dd 00:00:00")
+        Return Stamp(Date.Today.AddDays(offset))
     End Function
 
     <Fact>

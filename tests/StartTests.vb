@@ -50,7 +50,7 @@ Public Class StartTests
     Public Sub AnExpiredTrialEndsTheProgramAfterItsMessage()
         Dim database As String = NewDatabase()
         OnUiThread(Sub() StartMain())
-        Execute(database, "Update Purple Set TrialStart = ?, TrialEnd = ?", "2026-01-01 00:00:00", Date.Today.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
+        Execute(database, "Update Purple Set TrialStart = ?, TrialEnd = ?", "2026-01-01 00:00:00", Stamp(Date.Today.AddDays(-1)))
         OnUiThread(Sub()
                        Dim trialMessage As String = Nothing
                        Dim main As frmMain = Global.MyMaelstrom.My.MyProject.Forms.frmMain
