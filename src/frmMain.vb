@@ -73,7 +73,7 @@ Public Class frmMain
     Private Function fnGetTotalPauseTimeString(ByVal pTaskId As Double) As String
         Dim strPause As String, intPauseSeconds As Integer, intPauseMinutes As Integer, intPauseHours As Integer, intPauseDays As Integer
         Dim strTotalPauseTime As String = ""
-        Dim strHex As String, strHours As String, strMinutes As String, strSeconds As String
+        Dim strHours As String, strMinutes As String, strSeconds As String
         intPauseSeconds = 0
         intPauseMinutes = 0
         intPauseHours = 0
@@ -117,15 +117,15 @@ Public Class frmMain
             End If
             intPauseHours = intPauseHours + intTotalHours
         End If
-        strHex = "hr"
+        strHours = "hr"
         strMinutes = "min"
         strSeconds = "sec"
         ' Only 1 takes the singular; 0 and anything above 1 take the plural, as in "0 hrs", "1
         ' hr", "2 hrs".
         If intPauseHours > 1 Or intPauseHours = 0 Then
-            strHex = "hrs"
+            strHours = "hrs"
         Else
-            strHex = "hr"
+            strHours = "hr"
         End If
         If intPauseMinutes > 1 Or intPauseMinutes = 0 Then
             strMinutes = "mins"
@@ -138,7 +138,7 @@ Public Class frmMain
             strSeconds = "sec"
         End If
         If intPauseHours > 0 Then
-            strTotalPauseTime = intPauseHours & " " & strHex
+            strTotalPauseTime = intPauseHours & " " & strHours
         End If
         If intPauseMinutes > 0 Then
             strTotalPauseTime = strTotalPauseTime & " " & intPauseMinutes & " " & strMinutes
@@ -155,8 +155,6 @@ Public Class frmMain
     ''' </summary>
     Private Function fnGetPauseSeconds(ByVal pTaskId As Double) As Integer
         Dim strPause As String, intPauseSeconds As Integer, intPauseMinutes As Integer, intPauseHours As Integer, intPauseDays As Integer
-        Dim strTotalPauseTime As String = ""
-        Dim strHex As String, strHours As String, strMinutes As String, strSeconds As String
         Dim intTotalSeconds As Integer = 0
         intPauseSeconds = 0
         intPauseMinutes = 0
@@ -201,9 +199,9 @@ Public Class frmMain
     ''' "1 hr 30 mins". A count of 0 or below gives an empty string, since no part ends up above 0.
     ''' </summary>
     Private Function fnGetTotalTimeString(ByVal pintSeconds As Integer) As String
-        Dim strString As String, intSeconds As Integer, intMinutes As Integer, intHours As Integer
+        Dim intSeconds As Integer, intMinutes As Integer, intHours As Integer
         Dim strTotalString As String = ""
-        Dim strHex As String, strHours As String, strMinutes As String, strSeconds As String
+        Dim strHours As String, strMinutes As String, strSeconds As String
         intSeconds = 0
         intMinutes = 0
         intHours = 0
@@ -222,13 +220,13 @@ Public Class frmMain
                 intMinutes = intMinutes * -1
             End If
         End If
-        strHex = "hr"
+        strHours = "hr"
         strMinutes = "min"
         strSeconds = "sec"
         If intHours > 1 Or intHours = 0 Then
-            strHex = "hrs"
+            strHours = "hrs"
         Else
-            strHex = "hr"
+            strHours = "hr"
         End If
         If intMinutes > 1 Or intMinutes = 0 Then
             strMinutes = "mins"
@@ -241,7 +239,7 @@ Public Class frmMain
             strSeconds = "sec"
         End If
         If intHours > 0 Then
-            strTotalString = intHours & " " & strHex
+            strTotalString = intHours & " " & strHours
         End If
         If intMinutes > 0 Then
             strTotalString = strTotalString & " " & intMinutes & " " & strMinutes
@@ -261,7 +259,7 @@ Public Class frmMain
     Private Function fnGetTotalRunTimeString(ByVal pProjectId As Double) As String
         Dim strProject As String, intRunSeconds As Integer, intRunMinutes As Integer, intRunHours As Integer
         Dim strTotalRunTime As String = ""
-        Dim strHex As String, strHours As String, strMinutes As String, strSeconds As String
+        Dim strHours As String, strMinutes As String, strSeconds As String
         intRunSeconds = 0
         intRunMinutes = 0
         intRunHours = 0
@@ -303,13 +301,13 @@ Public Class frmMain
             intRunHours = intRunHours + intTotalHours
         End If
 
-        strHex = "hr"
+        strHours = "hr"
         strMinutes = "min"
         strSeconds = "sec"
         If intRunHours > 1 Or intRunHours = 0 Then
-            strHex = "hrs"
+            strHours = "hrs"
         Else
-            strHex = "hr"
+            strHours = "hr"
         End If
         If intRunMinutes > 1 Or intRunMinutes = 0 Then
             strMinutes = "mins"
@@ -322,7 +320,7 @@ Public Class frmMain
             strSeconds = "sec"
         End If
         If intRunHours > 0 Then
-            strTotalRunTime = intRunHours & " " & strHex
+            strTotalRunTime = intRunHours & " " & strHours
         End If
         If intRunMinutes > 0 Then
             strTotalRunTime = strTotalRunTime & " " & intRunMinutes & " " & strMinutes
