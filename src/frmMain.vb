@@ -339,8 +339,8 @@ Public Class frmMain
         Using conn As New OleDbConnection(My.Settings.MaelstromConnectionString)
             conn.Open()
             Dim parmFrequency As OleDbParameter
-            Dim strFrequency As String = "Select * From TaskDefinition Where Frequency = ? And FrequencyDate = ?"
-            Dim command As New OleDbCommand(strFrequency, conn)
+            Dim strCommand As String = "Select * From TaskDefinition Where Frequency = ? And FrequencyDate = ?"
+            Dim command As New OleDbCommand(strCommand, conn)
             parmFrequency = New OleDbParameter
             parmFrequency.OleDbType = OleDbType.WChar
             parmFrequency.Size = 30
@@ -352,30 +352,30 @@ Public Class frmMain
             command.Parameters.Add(parmFrequency)
             command.Parameters.Add(parmDate)
             taskReader = command.ExecuteReader()
-            Dim dblTaskId As String, strTask As String, strPriority As String, strCategory As String, strSubCategory As String, strFrequencyDate As String
+            Dim strTask As String, strCategory As String, strPriority As String, strSubCategory As String, strFrequency As String, strFrequencyDate As String
             Dim clsTask As New cTaskExecution
             strFrequencyDate = ""
-            dblTaskId = ""
-            strCategory = ""
             strTask = ""
-            strPriority = ""
             strSubCategory = ""
+            strCategory = ""
+            strPriority = ""
+            strFrequency = ""
             ' Select * is read by position. Columns 0, 1, 2, 6, 7 and 10 of TaskDefinition feed
-            ' the task id, task, category, sub-category, frequency date and priority. Reordering
+            ' the task, category, sub-category, frequency, frequency date and priority. Reordering
             ' that table's columns changes what these reads get.
             While taskReader.Read() = True
-                dblTaskId = taskReader(0).ToString
-                strTask = taskReader(1).ToString
-                strCategory = taskReader(2).ToString
-                strSubCategory = taskReader(6).ToString
+                strTask = taskReader(0).ToString
+                strCategory = taskReader(1).ToString
+                strSubCategory = taskReader(2).ToString
+                strFrequency = taskReader(6).ToString
                 strFrequencyDate = taskReader(7).ToString
                 strPriority = taskReader(10).ToString
                 ' FrequencyDate must hold a date, because an empty value does not convert.
                 Dim datFrequencyDate As Date = strFrequencyDate
                 ' The insert runs only when the check returns 0 or less. That is what lets this
                 ' routine run both at load and again from sRefreshTasks.
-                If clsTask.fnOneTimeTaskDone(strTask, strCategory, dblTaskId, strSubCategory, datFrequencyDate.ToShortDateString) <= 0 Then
-                    clsTask.sInsertOneTimeTaskExecution(strTask, strCategory, dblTaskId, strSubCategory, datFrequencyDate.ToShortDateString, strPriority)
+                If clsTask.fnOneTimeTaskDone(strCategory, strSubCategory, strTask, strFrequency, datFrequencyDate.ToShortDateString) <= 0 Then
+                    clsTask.sInsertOneTimeTaskExecution(strCategory, strSubCategory, strTask, strFrequency, datFrequencyDate.ToShortDateString, strPriority)
                 End If
             End While
             taskReader.Close()
@@ -386,8 +386,8 @@ Public Class frmMain
             conn.Open()
             Dim parmFrequency As OleDbParameter
             ' The <= test picks up every daily definition whose start date has been reached.
-            Dim strFrequency As String = "Select * From TaskDefinition Where Frequency = ? And FrequencyDate <= ?"
-            Dim command As New OleDbCommand(strFrequency, conn)
+            Dim strCommand As String = "Select * From TaskDefinition Where Frequency = ? And FrequencyDate <= ?"
+            Dim command As New OleDbCommand(strCommand, conn)
             parmFrequency = New OleDbParameter
             parmFrequency.OleDbType = OleDbType.WChar
             parmFrequency.Size = 30
@@ -399,29 +399,29 @@ Public Class frmMain
             command.Parameters.Add(parmFrequency)
             command.Parameters.Add(parmDate)
             taskReader = command.ExecuteReader()
-            Dim dblTaskId As String, strTask As String, strPriority As String, strCategory As String, strSubCategory As String, strFrequencyDate As String
+            Dim strTask As String, strCategory As String, strPriority As String, strSubCategory As String, strFrequency As String, strFrequencyDate As String
             Dim clsTask As New cTaskExecution
             strFrequencyDate = ""
-            dblTaskId = ""
-            strCategory = ""
             strTask = ""
-            strPriority = ""
             strSubCategory = ""
+            strCategory = ""
+            strPriority = ""
+            strFrequency = ""
             While taskReader.Read() = True
-                dblTaskId = taskReader(0).ToString
-                strTask = taskReader(1).ToString
-                strCategory = taskReader(2).ToString
-                strSubCategory = taskReader(6).ToString
+                strTask = taskReader(0).ToString
+                strCategory = taskReader(1).ToString
+                strSubCategory = taskReader(2).ToString
+                strFrequency = taskReader(6).ToString
                 strFrequencyDate = taskReader(7).ToString
                 strPriority = taskReader(10).ToString
                 Dim datFrequencyDate As Date = strFrequencyDate
                 ' The first check uses the definition's start date. Once that row exists, later
                 ' runs check for, and insert, a row dated today.
-                If clsTask.fnDailyTaskDone(strTask, strCategory, dblTaskId, strSubCategory, datFrequencyDate.ToShortDateString) <= 0 Then
-                    clsTask.sInsertDailyTaskExecution(strTask, strCategory, dblTaskId, strSubCategory, datFrequencyDate.ToShortDateString, strPriority)
+                If clsTask.fnDailyTaskDone(strCategory, strSubCategory, strTask, strFrequency, datFrequencyDate.ToShortDateString) <= 0 Then
+                    clsTask.sInsertDailyTaskExecution(strCategory, strSubCategory, strTask, strFrequency, datFrequencyDate.ToShortDateString, strPriority)
                 Else
-                    If clsTask.fnDailyTaskDone(strTask, strCategory, dblTaskId, strSubCategory, Date.Today.ToShortDateString) <= 0 Then
-                        clsTask.sInsertDailyTaskExecution(strTask, strCategory, dblTaskId, strSubCategory, Date.Today.ToShortDateString, strPriority)
+                    If clsTask.fnDailyTaskDone(strCategory, strSubCategory, strTask, strFrequency, Date.Today.ToShortDateString) <= 0 Then
+                        clsTask.sInsertDailyTaskExecution(strCategory, strSubCategory, strTask, strFrequency, Date.Today.ToShortDateString, strPriority)
                     End If
                 End If
             End While
@@ -438,8 +438,8 @@ Public Class frmMain
         Using conn As New OleDbConnection(My.Settings.MaelstromConnectionString)
             conn.Open()
             Dim parmFrequency As OleDbParameter
-            Dim strFrequency As String = "Select * From TaskDefinition Where Frequency = ? And FrequencyDay = ?"
-            Dim command As New OleDbCommand(strFrequency, conn)
+            Dim strCommand As String = "Select * From TaskDefinition Where Frequency = ? And FrequencyDay = ?"
+            Dim command As New OleDbCommand(strCommand, conn)
             Dim datReportDate As Date
             parmFrequency = New OleDbParameter
             parmFrequency.OleDbType = OleDbType.WChar
@@ -453,26 +453,24 @@ Public Class frmMain
             command.Parameters.Add(parmFrequency)
             command.Parameters.Add(parmDay)
             taskReader = command.ExecuteReader()
-            Dim dblTaskId As String, strTask As String, strPriority As String, strCategory As String, strSubCategory As String, strFrequencyDay As String, strExecDay As String
+            Dim strTask As String, strCategory As String, strPriority As String, strSubCategory As String, strFrequency As String, strFrequencyDay As String
             Dim clsTask As New cTaskExecution
-            dblTaskId = ""
-            strCategory = ""
             strTask = ""
+            strSubCategory = ""
+            strCategory = ""
             strPriority = ""
             strFrequencyDay = ""
-            strExecDay = ""
-            strSubCategory = ""
+            strFrequency = ""
             datReportDate = Date.Today.ToShortDateString
             While taskReader.Read() = True
-                dblTaskId = taskReader(0).ToString
-                strTask = taskReader(1).ToString
-                strCategory = taskReader(2).ToString
-                strSubCategory = taskReader(6).ToString
+                strTask = taskReader(0).ToString
+                strCategory = taskReader(1).ToString
+                strSubCategory = taskReader(2).ToString
+                strFrequency = taskReader(6).ToString
                 strFrequencyDay = taskReader(9).ToString
-                ' In this routine column 10 is passed as the exec day, and no priority is read.
-                strExecDay = taskReader(10).ToString
-                If clsTask.fnWeeklyTaskDone(strTask, strCategory, dblTaskId, strSubCategory, strFrequencyDay, datReportDate) <= 0 Then
-                    clsTask.sInsertWeeklyTaskExecution(strTask, strCategory, dblTaskId, strSubCategory, datReportDate, strFrequencyDay, strExecDay)
+                strPriority = taskReader(10).ToString
+                If clsTask.fnWeeklyTaskDone(strCategory, strSubCategory, strTask, strFrequency, strFrequencyDay, datReportDate) <= 0 Then
+                    clsTask.sInsertWeeklyTaskExecution(strCategory, strSubCategory, strTask, strFrequency, datReportDate, strFrequencyDay, strPriority)
                 End If
             End While
             taskReader.Close()
@@ -486,8 +484,8 @@ Public Class frmMain
         Using conn As New OleDbConnection(My.Settings.MaelstromConnectionString)
             conn.Open()
             Dim parmFrequency As OleDbParameter
-            Dim strFrequency As String = "Select * From TaskDefinition Where Frequency = ? And FrequencyDay = ?"
-            Dim command As New OleDbCommand(strFrequency, conn)
+            Dim strCommand As String = "Select * From TaskDefinition Where Frequency = ? And FrequencyDay = ?"
+            Dim command As New OleDbCommand(strCommand, conn)
             Dim datReportDate As Date
             parmFrequency = New OleDbParameter
             parmFrequency.OleDbType = OleDbType.WChar
@@ -501,25 +499,24 @@ Public Class frmMain
             command.Parameters.Add(parmFrequency)
             command.Parameters.Add(parmDay)
             taskReader = command.ExecuteReader()
-            Dim dblTaskId As String, strTask As String, strPriority As String, strCategory As String, strSubCategory As String, strFrequencyDay As String, strExecDay As String
+            Dim strTask As String, strCategory As String, strPriority As String, strSubCategory As String, strFrequency As String, strFrequencyDay As String
             Dim clsTask As New cTaskExecution
-            dblTaskId = ""
-            strCategory = ""
             strTask = ""
+            strSubCategory = ""
+            strCategory = ""
             strPriority = ""
             strFrequencyDay = ""
-            strExecDay = ""
-            strSubCategory = ""
+            strFrequency = ""
             datReportDate = Date.Today.ToShortDateString
             While taskReader.Read() = True
-                dblTaskId = taskReader(0).ToString
-                strTask = taskReader(1).ToString
-                strCategory = taskReader(2).ToString
-                strSubCategory = taskReader(6).ToString
+                strTask = taskReader(0).ToString
+                strCategory = taskReader(1).ToString
+                strSubCategory = taskReader(2).ToString
+                strFrequency = taskReader(6).ToString
                 strFrequencyDay = taskReader(9).ToString
-                strExecDay = taskReader(10).ToString
-                If clsTask.fnBiWeeklyTaskDone(strTask, strCategory, dblTaskId, strSubCategory, strFrequencyDay, datReportDate) <= 0 Then
-                    clsTask.sInsertBiWeeklyTaskExecution(strTask, strCategory, dblTaskId, strSubCategory, datReportDate, strFrequencyDay, strExecDay)
+                strPriority = taskReader(10).ToString
+                If clsTask.fnBiWeeklyTaskDone(strCategory, strSubCategory, strTask, strFrequency, strFrequencyDay, datReportDate) <= 0 Then
+                    clsTask.sInsertBiWeeklyTaskExecution(strCategory, strSubCategory, strTask, strFrequency, datReportDate, strFrequencyDay, strPriority)
                 End If
             End While
             taskReader.Close()
@@ -532,8 +529,8 @@ Public Class frmMain
         Using conn As New OleDbConnection(My.Settings.MaelstromConnectionString)
             conn.Open()
             Dim parmFrequency As OleDbParameter
-            Dim strFrequency As String = "Select * From TaskDefinition Where Frequency = ? And FrequencyMonthDay = ?"
-            Dim command As New OleDbCommand(strFrequency, conn)
+            Dim strCommand As String = "Select * From TaskDefinition Where Frequency = ? And FrequencyMonthDay = ?"
+            Dim command As New OleDbCommand(strCommand, conn)
             Dim datReportDate As Date
             parmFrequency = New OleDbParameter
             parmFrequency.OleDbType = OleDbType.WChar
@@ -546,26 +543,25 @@ Public Class frmMain
             command.Parameters.Add(parmFrequency)
             command.Parameters.Add(parmDay)
             taskReader = command.ExecuteReader()
-            Dim dblTaskId As String, strTask As String, strPriority As String, strCategory As String, strSubCategory As String, intFrequencyDay As Integer, strExecDay As String
+            Dim strTask As String, strCategory As String, strPriority As String, strSubCategory As String, strFrequency As String, intFrequencyDay As Integer
             Dim clsTask As New cTaskExecution
-            dblTaskId = ""
-            strCategory = ""
             strTask = ""
+            strSubCategory = ""
+            strCategory = ""
             strPriority = ""
             intFrequencyDay = 0
-            strSubCategory = ""
-            strExecDay = ""
+            strFrequency = ""
             datReportDate = Date.Today.ToShortDateString
             While taskReader.Read() = True
-                dblTaskId = taskReader(0).ToString
-                strTask = taskReader(1).ToString
-                strCategory = taskReader(2).ToString
-                strSubCategory = taskReader(6).ToString
+                strTask = taskReader(0).ToString
+                strCategory = taskReader(1).ToString
+                strSubCategory = taskReader(2).ToString
+                strFrequency = taskReader(6).ToString
                 ' Column 8 must hold a whole number, since its text is converted back to Integer.
                 intFrequencyDay = taskReader(8).ToString
-                strExecDay = taskReader(10).ToString
-                If clsTask.fnMonthlyTaskDone(strTask, strCategory, dblTaskId, strSubCategory, intFrequencyDay, datReportDate) <= 0 Then
-                    clsTask.sInsertMonthlyTaskExecution(strTask, strCategory, dblTaskId, strSubCategory, datReportDate, intFrequencyDay, strExecDay)
+                strPriority = taskReader(10).ToString
+                If clsTask.fnMonthlyTaskDone(strCategory, strSubCategory, strTask, strFrequency, intFrequencyDay, datReportDate) <= 0 Then
+                    clsTask.sInsertMonthlyTaskExecution(strCategory, strSubCategory, strTask, strFrequency, datReportDate, intFrequencyDay, strPriority)
                 End If
             End While
             taskReader.Close()
@@ -577,8 +573,8 @@ Public Class frmMain
             Dim parmFrequency As OleDbParameter
             ' The <= test catches definitions whose next date has passed as well as those due
             ' today.
-            Dim strFrequency As String = "Select * From TaskDefinition Where Frequency = ? And FrequencyDate <= ?"
-            Dim command As New OleDbCommand(strFrequency, conn)
+            Dim strCommand As String = "Select * From TaskDefinition Where Frequency = ? And FrequencyDate <= ?"
+            Dim command As New OleDbCommand(strCommand, conn)
             parmFrequency = New OleDbParameter
             parmFrequency.OleDbType = OleDbType.WChar
             parmFrequency.Size = 30
@@ -590,24 +586,24 @@ Public Class frmMain
             command.Parameters.Add(parmFrequency)
             command.Parameters.Add(parmDate)
             taskReader = command.ExecuteReader()
-            Dim dblTaskId As String, strTask As String, strPriority As String, strCategory As String, strSubCategory As String, strFrequencyDate As String
+            Dim strTask As String, strCategory As String, strPriority As String, strSubCategory As String, strFrequency As String, strFrequencyDate As String
             Dim clsTask As New cTaskExecution
             strFrequencyDate = ""
-            dblTaskId = ""
-            strCategory = ""
             strTask = ""
-            strPriority = ""
             strSubCategory = ""
+            strCategory = ""
+            strPriority = ""
+            strFrequency = ""
             While taskReader.Read() = True
-                dblTaskId = taskReader(0).ToString
-                strTask = taskReader(1).ToString
-                strCategory = taskReader(2).ToString
-                strSubCategory = taskReader(6).ToString
+                strTask = taskReader(0).ToString
+                strCategory = taskReader(1).ToString
+                strSubCategory = taskReader(2).ToString
+                strFrequency = taskReader(6).ToString
                 strFrequencyDate = taskReader(7).ToString
                 strPriority = taskReader(10).ToString
                 Dim datFrequencyDate As Date = strFrequencyDate
-                If clsTask.fnBiAnnualTaskDone(strTask, strCategory, dblTaskId, strSubCategory, datFrequencyDate.ToShortDateString) <= 0 Then
-                    clsTask.sInsertBiAnnualTaskExecution(strTask, strCategory, dblTaskId, strSubCategory, datFrequencyDate.ToShortDateString, strPriority)
+                If clsTask.fnBiAnnualTaskDone(strCategory, strSubCategory, strTask, strFrequency, datFrequencyDate.ToShortDateString) <= 0 Then
+                    clsTask.sInsertBiAnnualTaskExecution(strCategory, strSubCategory, strTask, strFrequency, datFrequencyDate.ToShortDateString, strPriority)
                     ' The next due date counts from today, not from the old FrequencyDate. It is
                     ' written back so the <= query skips this definition until then. DateAdd
                     ' clamps to the month's end, so a run on the 31st lands on the 30th when the
@@ -617,7 +613,7 @@ Public Class frmMain
                     datHalfYear = DateAdd(DateInterval.Month, 6, datToday)
 
                     Dim clsTasks As New cTasks
-                    clsTasks.sUpdateBiAnnualTaskDate(dblTaskId, strTask, strCategory, strSubCategory, datHalfYear.ToShortDateString)
+                    clsTasks.sUpdateBiAnnualTaskDate(strTask, strCategory, strSubCategory, strFrequency, datHalfYear.ToShortDateString)
                 End If
             End While
             taskReader.Close()
@@ -627,8 +623,8 @@ Public Class frmMain
         Using conn As New OleDbConnection(My.Settings.MaelstromConnectionString)
             conn.Open()
             Dim parmFrequency As OleDbParameter
-            Dim strFrequency As String = "Select * From TaskDefinition Where Frequency = ? And FrequencyDate <= ?"
-            Dim command As New OleDbCommand(strFrequency, conn)
+            Dim strCommand As String = "Select * From TaskDefinition Where Frequency = ? And FrequencyDate <= ?"
+            Dim command As New OleDbCommand(strCommand, conn)
             parmFrequency = New OleDbParameter
             parmFrequency.OleDbType = OleDbType.WChar
             parmFrequency.Size = 30
@@ -640,33 +636,32 @@ Public Class frmMain
             command.Parameters.Add(parmFrequency)
             command.Parameters.Add(parmDate)
             taskReader = command.ExecuteReader()
-            Dim dblTaskId As String, strTask As String, strPriority As String, strCategory As String, strSubCategory As String, strFrequencyDate As String
+            Dim strTask As String, strCategory As String, strPriority As String, strSubCategory As String, strFrequency As String, strFrequencyDate As String
             Dim clsTask As New cTaskExecution
             strFrequencyDate = ""
-            dblTaskId = ""
-            strCategory = ""
             strTask = ""
-            strPriority = ""
             strSubCategory = ""
+            strCategory = ""
+            strPriority = ""
+            strFrequency = ""
             While taskReader.Read() = True
-                dblTaskId = taskReader(0).ToString
-                strTask = taskReader(1).ToString
-                strCategory = taskReader(2).ToString
-                strSubCategory = taskReader(6).ToString
+                strTask = taskReader(0).ToString
+                strCategory = taskReader(1).ToString
+                strSubCategory = taskReader(2).ToString
+                strFrequency = taskReader(6).ToString
                 strFrequencyDate = taskReader(7).ToString
                 strPriority = taskReader(10).ToString
                 Dim datFrequencyDate As Date = strFrequencyDate
-                If clsTask.fnAnnualTaskDone(strTask, strCategory, dblTaskId, strSubCategory, datFrequencyDate.ToShortDateString) <= 0 Then
-                    clsTask.sInsertAnnualTaskExecution(strTask, strCategory, dblTaskId, strSubCategory, datFrequencyDate.ToShortDateString, strPriority)
-                    ' The variable holds one year from today and is written through the same
-                    ' sUpdateBiAnnualTaskDate call. A run on a leap day lands on the 28th of
-                    ' February the next year.
-                    Dim datHalfYear As Date
+                If clsTask.fnAnnualTaskDone(strCategory, strSubCategory, strTask, strFrequency, datFrequencyDate.ToShortDateString) <= 0 Then
+                    clsTask.sInsertAnnualTaskExecution(strCategory, strSubCategory, strTask, strFrequency, datFrequencyDate.ToShortDateString, strPriority)
+                    ' The next due date is one year from today. A run on a leap day lands on the
+                    ' 28th of February the next year.
+                    Dim datNextYear As Date
                     Dim datToday As Date = Date.Today.ToShortDateString
-                    datHalfYear = DateAdd(DateInterval.Year, 1, datToday)
+                    datNextYear = DateAdd(DateInterval.Year, 1, datToday)
 
                     Dim clsTasks As New cTasks
-                    clsTasks.sUpdateBiAnnualTaskDate(dblTaskId, strTask, strCategory, strSubCategory, datHalfYear.ToShortDateString)
+                    clsTasks.sUpdateAnnualTaskDate(strTask, strCategory, strSubCategory, strFrequency, datNextYear.ToShortDateString)
                 End If
             End While
             taskReader.Close()
@@ -679,13 +674,11 @@ Public Class frmMain
     Private Sub sGetUndoneWeeklyTasks()
         Using conn As New OleDbConnection(My.Settings.MaelstromConnectionString)
             conn.Open()
-            Dim parmFrequency As OleDbParameter
-            Dim strFrequency As String = "Select * From TaskExecution Where Frequency = 'Weekly on...'"
-            Dim command As New OleDbCommand(strFrequency, conn)
+            Dim strCommand As String = "Select * From TaskExecution Where Frequency = 'Weekly on...'"
+            Dim command As New OleDbCommand(strCommand, conn)
             taskReader = command.ExecuteReader()
             Dim dblTaskId As Double, datReportDate As Date, datExecDate As Date, strStatus As String
             Dim clsTask As New cTaskExecution
-            Dim strCategory As String, strSubCategory As String, strPriority As String, strTask As String, strExecDay As String, strFrequencyDay As String
             datReportDate = Date.Today.ToShortDateString
             While taskReader.Read() = True
                 ' TaskExecution is read by position: 2 is the task id, 5 the exec date, 16 the
@@ -707,13 +700,11 @@ Public Class frmMain
     Private Sub sGetUndoneBiWeeklyTasks()
         Using conn As New OleDbConnection(My.Settings.MaelstromConnectionString)
             conn.Open()
-            Dim parmFrequency As OleDbParameter
-            Dim strFrequency As String = "Select * From TaskExecution Where Frequency = 'Bi-weekly on...'"
-            Dim command As New OleDbCommand(strFrequency, conn)
+            Dim strCommand As String = "Select * From TaskExecution Where Frequency = 'Bi-weekly on...'"
+            Dim command As New OleDbCommand(strCommand, conn)
             taskReader = command.ExecuteReader()
             Dim dblTaskId As Double, datReportDate As Date, datExecDate As Date, strStatus As String
             Dim clsTask As New cTaskExecution
-            Dim strCategory As String, strSubCategory As String, strPriority As String, strTask As String, strExecDay As String, strFrequencyDay As String
             datReportDate = Date.Today.ToShortDateString
             While taskReader.Read() = True
                 dblTaskId = taskReader(2).ToString
@@ -732,13 +723,11 @@ Public Class frmMain
     Private Sub sGetUndoneMonthlyTasks()
         Using conn As New OleDbConnection(My.Settings.MaelstromConnectionString)
             conn.Open()
-            Dim parmFrequency As OleDbParameter
-            Dim strFrequency As String = "Select * From TaskExecution Where Frequency = 'Monthly on...'"
-            Dim command As New OleDbCommand(strFrequency, conn)
+            Dim strCommand As String = "Select * From TaskExecution Where Frequency = 'Monthly on...'"
+            Dim command As New OleDbCommand(strCommand, conn)
             taskReader = command.ExecuteReader()
-            Dim dblTaskId As Double, datReportDate As Date, datExecDate As Date, strStatus As String
+            Dim dblTaskId As Double, datExecDate As Date, strStatus As String
             Dim clsTask As New cTaskExecution
-            Dim strCategory As String, strSubCategory As String, strPriority As String, strTask As String, strExecDay As String, intFrequencyDay As Integer
             While taskReader.Read() = True
                 dblTaskId = taskReader(2).ToString
                 datExecDate = taskReader(5).ToString
