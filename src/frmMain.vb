@@ -787,7 +787,6 @@ Public Class frmMain
         ' dgvToDo_RowEnter sets the same captions from the row's Status, so the strings must match
         ' in both places.
         If btnStart.Text = "Start" Then
-            Dim datTaskStartDate As Date
             Dim datTaskStartTime As Date
             datTaskStartTime = TimeOfDay
             ' The round trip through ToLongTimeString keeps only the time of day on the base date
@@ -850,7 +849,6 @@ Public Class frmMain
     Public Sub sManageProjectExecution()
         'added new code for tracking pauses
         Dim clsProject As New cProjects
-        Dim strMessage As String
         ' The execution window keeps the project it is opened or stopped for, whatever row the
         ' grid moves to afterwards.
         frmProjectExecution.intProjectID = intProjectID
@@ -956,18 +954,16 @@ Public Class frmMain
             If intDays < 0 Then
                 intDays = 0
             End If
-            ' Date(863990000000) is a tick count. 863,990,000,000 × 100 ns = 86,399 s, which is
-            ' 23:59:59 on the base date. The first span therefore runs from the start time to one
-            ' second before midnight.
-            Dim strMidnight As New Date(863990000000)
-            strMidnight = strMidnight.ToLongTimeString
-            intSecondsToAdd = DateDiff(DateInterval.Second, datTaskStartTime, strMidnight)
+            ' The first span runs from the start time to one second before midnight.
+            Dim datMidnight As Date = #11:59:59 PM#
+            datMidnight = datMidnight.ToLongTimeString
+            intSecondsToAdd = DateDiff(DateInterval.Second, datTaskStartTime, datMidnight)
             ' New Date is 00:00:00 on the base date, so the next line adds the seconds from
             ' midnight to the stop time. Example: start 22:00:00, stop 01:30:00 next day gives
             ' 7,199 + 5,400 = 12,599 s, and intDays is 0.
-            Dim parmDay As New Date
-            parmDay = parmDay.ToLongTimeString
-            intSecondsToAdd = intSecondsToAdd + DateDiff(DateInterval.Second, parmDay, datTaskStopTime)
+            Dim datDayStart As New Date
+            datDayStart = datDayStart.ToLongTimeString
+            intSecondsToAdd = intSecondsToAdd + DateDiff(DateInterval.Second, datDayStart, datTaskStopTime)
 
 
         Else
@@ -1002,7 +998,7 @@ Public Class frmMain
     ''' minutes and seconds.
     ''' </summary>
     Private Sub sProjectTaskWasPaused(ByVal intTaskID As Double)
-        Dim datTaskPauseDate As Date, datTaskPauseTime As Date
+        Dim datTaskPauseTime As Date
         Dim clsProject As New cProjects
 
         datTaskPauseTime = clsProject.fnGetTaskPauseStart(intTaskID)
@@ -1369,16 +1365,11 @@ Public Class frmMain
     End Sub
 
     Private Sub btnProjectDone_Click(sender As System.Object, e As System.EventArgs) Handles btnProjectDone.Click
-        Dim blnAns As Boolean, strAns As Integer
+        Dim intAnswer As Integer
         ' Only Yes ends the project; No returns with nothing changed.
-        strAns = MsgBox("You have clicked to end the project. Click 'No' to continue the project. Click 'Yes' to end the project.", _
+        intAnswer = MsgBox("You have clicked to end the project. Click 'No' to continue the project. Click 'Yes' to end the project.", _
                         MsgBoxStyle.YesNo, "End Project?")
-        If strAns = MsgBoxResult.Yes Then
-            blnAns = True
-        Else
-            blnAns = False
-        End If
-        If blnAns = False Then Exit Sub
+        If intAnswer <> MsgBoxResult.Yes Then Exit Sub
         ' A running project is stopped first, as Stop does, so its running tasks are stopped with
         ' their time added and its execution window closes. The refresh there moves intProjectID.
         If btnProjectStart.Text = "Stop" Then
@@ -1430,8 +1421,7 @@ Public Class frmMain
 
 
     Private Sub CompYesterdayToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CompYesterdayToolStripMenuItem.Click
-        Dim intDays As Double = -1
-        Dim datYesterday As Date = DateAdd(DateInterval.Day, intDays, Date.Today)
+        Dim datYesterday As Date = DateAdd(DateInterval.Day, -1, Date.Today)
         Dim frmComp As New frmCompletedGenTasks
         frmComp.datStart = datYesterday
         frmComp.datEnd = datYesterday
@@ -1476,9 +1466,9 @@ Public Class frmMain
 
     Private Sub CompThisMonthToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CompThisMonthToolStripMenuItem.Click
         Dim frmComp As New frmCompletedGenTasks
-        Dim intToday As Date = Date.Today
+        Dim datToday As Date = Date.Today
         Dim intDayOfMonth As Integer = 0
-        intDayOfMonth = intToday.Day
+        intDayOfMonth = datToday.Day
         ' Goes back day-of-month minus 1 days to reach the 1st. On the 1st, Days stays 0.
         Dim Days As Double = intDayOfMonth - 1
         If Days > 0 Then
@@ -1500,8 +1490,7 @@ Public Class frmMain
 
 
     Private Sub UnfYesterdayToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles UnfYesterdayToolStripMenuItem.Click
-        Dim intDays As Double = -1
-        Dim datYesterday As Date = DateAdd(DateInterval.Day, intDays, Date.Today)
+        Dim datYesterday As Date = DateAdd(DateInterval.Day, -1, Date.Today)
         Dim frmUG As New frmUndoneGenTasks
         frmUG.datStart = datYesterday
         frmUG.datEnd = datYesterday
@@ -1547,9 +1536,9 @@ Public Class frmMain
 
     Private Sub UnfThisMonthToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles UnfThisMonthToolStripMenuItem.Click
         Dim frmUG As New frmUndoneGenTasks
-        Dim intToday As Date = Date.Today
+        Dim datToday As Date = Date.Today
         Dim intDayOfMonth As Integer = 0
-        intDayOfMonth = intToday.Day
+        intDayOfMonth = datToday.Day
         ' This goes back to the 1st of the month, the same as the Completed "This month" report.
         Dim Days As Double = intDayOfMonth - 1
         If Days > 0 Then
