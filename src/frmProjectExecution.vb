@@ -200,7 +200,6 @@ Public Class frmProjectExecution
         ' "Resume" continues a paused or stopped task, and "Pause" pauses a running one.
         ' dgvProjectTasks_RowEnter sets the same captions, so the literal texts must match
         ' exactly.
-        Dim strTaskStatus As String = ""
         Dim objProjects As New cProjects
         Dim dtTaskTime As Date, dtNewStartTime As Date
         Dim dtNewPauseStart As Date, dtNewPauseEnd As Date
@@ -270,25 +269,25 @@ Public Class frmProjectExecution
     Private Sub sManageStops()
         ' Computes the time from the task's stored start to now, splits it into days, hours,
         ' minutes and seconds, and passes it to sProjectTaskStopping for intTaskID.
-        Dim dtTaskTime As Date, dtStartTime As Date
+        Dim dtTaskTime As Date, dtStartDate As Date
         Dim intTaskTimeSeconds As Integer, intTaskTimeMinutes As Integer, intTaskTimeHours As Integer
         Dim dtOrigStartTime As Date, intTaskTimeDays As Integer
         Dim objProjects As New cProjects
         Dim dtTimeSince As Date, dtMidnight As Date
         intTaskTimeSeconds = 0 : intTaskTimeMinutes = 0 : intTaskTimeHours = 0 : intTaskTimeDays = 0
-        dtStartTime = objProjects.fnGetTaskStart(intTaskID)
+        dtStartDate = objProjects.fnGetTaskStart(intTaskID)
         ' Only the date part of the start is kept here, and only the time part of the original
         ' start is kept below.
-        dtStartTime = dtStartTime.ToShortDateString
+        dtStartDate = dtStartDate.ToShortDateString
         dtOrigStartTime = objProjects.fnGetTaskStartTime(intTaskID)
         dtOrigStartTime = dtOrigStartTime.ToLongTimeString
         dtTaskTime = TimeOfDay
         dtTaskTime = dtTaskTime.ToLongTimeString
 
-        If Today.ToShortDateString <> dtStartTime Then
+        If Today.ToShortDateString <> dtStartDate Then
             ' Counts whole days between the start day and today, less one, because the first and
             ' last days are counted in seconds. A task started two days ago gives 1.
-            intTaskTimeDays = DateDiff(DateInterval.Day, dtStartTime, Today)
+            intTaskTimeDays = DateDiff(DateInterval.Day, dtStartDate, Today)
             intTaskTimeDays = intTaskTimeDays - 1
             If intTaskTimeDays < 0 Then intTaskTimeDays = 0
             dtMidnight = #11:59:59 PM#
@@ -323,16 +322,16 @@ Public Class frmProjectExecution
     Private Sub sSetProjectTaskRowColours()
         ' Colours rows by the Status column (index 3): idle, running (Started or Resumed) and
         ' halted (Paused or Stopped). Any other status keeps the default colour.
-        Dim intRows As Integer, rowIndex As Integer = 0
-        Dim strTest As Object
+        Dim rowIndex As Integer = 0
+        Dim strStatus As Object
         If dgvProjectTasks.RowCount <= 0 Then Exit Sub
         For rowIndex = 0 To dgvProjectTasks.RowCount - 1
-            strTest = dgvProjectTasks.Rows(rowIndex).Cells(3).Value
-            If strTest = "Idle" Then
+            strStatus = dgvProjectTasks.Rows(rowIndex).Cells(3).Value
+            If strStatus = "Idle" Then
                 dgvProjectTasks.Rows(rowIndex).DefaultCellStyle.BackColor = Color.FloralWhite
-            ElseIf strTest = "Started" OrElse strTest = "Resumed" Then
+            ElseIf strStatus = "Started" OrElse strStatus = "Resumed" Then
                 dgvProjectTasks.Rows(rowIndex).DefaultCellStyle.BackColor = Color.LightCyan
-            ElseIf strTest = "Paused" OrElse strTest = "Stopped" Then
+            ElseIf strStatus = "Paused" OrElse strStatus = "Stopped" Then
                 dgvProjectTasks.Rows(rowIndex).DefaultCellStyle.BackColor = Color.LightSalmon
             End If
         Next
@@ -539,13 +538,13 @@ Public Class frmProjectExecution
     '***********************************************************************
     Private Sub NewProjectTaskToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewProjectTaskToolStripMenuItem.Click
         My.Settings.gblnProjectTaskList = True
-        Dim obJProject As New frmNewProject
-        obJProject.cboCategories.Text = strCategory
-        obJProject.cboSubCategories.Text = strSubCategory
-        obJProject.cboProjects.Text = strProject
-        obJProject.intProjectID = intProjectID
-        obJProject.sGetProjectInfo()
-        obJProject.Show()
+        Dim objProject As New frmNewProject
+        objProject.cboCategories.Text = strCategory
+        objProject.cboSubCategories.Text = strSubCategory
+        objProject.cboProjects.Text = strProject
+        objProject.intProjectID = intProjectID
+        objProject.sGetProjectInfo()
+        objProject.Show()
     End Sub
 
     '*******************************************************************************************************************
