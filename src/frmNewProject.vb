@@ -156,7 +156,7 @@ Public Class frmNewProject
         Dim strSQL As String
         Dim adoCommand As OleDbCommand
         Dim adoDataReader As OleDbDataReader
-        Dim adoParamProjectTask As OleDbParameter
+        Dim adoParamProject As OleDbParameter
         Dim adoParamCategory As OleDbParameter
         Dim adoParamSubCategory As OleDbParameter
 
@@ -165,10 +165,10 @@ Public Class frmNewProject
             adoConnection.Open()
             strSQL = "Select ProjectTask, TaskOrder From ProjectTasks Where Project = ? And Category = ? And SubCategory = ? And Completed = False Order By TaskOrder"
             adoCommand = New OleDbCommand(strSQL, adoConnection)
-            adoParamProjectTask = New OleDbParameter()
-            adoParamProjectTask.OleDbType = OleDbType.WChar
-            adoParamProjectTask.Size = 100
-            adoParamProjectTask.Value = pProject
+            adoParamProject = New OleDbParameter()
+            adoParamProject.OleDbType = OleDbType.WChar
+            adoParamProject.Size = 100
+            adoParamProject.Value = pProject
             adoParamCategory = New OleDbParameter()
             adoParamCategory.OleDbType = OleDbType.WChar
             adoParamCategory.Size = 100
@@ -177,7 +177,7 @@ Public Class frmNewProject
             adoParamSubCategory.OleDbType = OleDbType.WChar
             adoParamSubCategory.Size = 100
             adoParamSubCategory.Value = pSubCategory
-            adoCommand.Parameters.Add(adoParamProjectTask)
+            adoCommand.Parameters.Add(adoParamProject)
             adoCommand.Parameters.Add(adoParamCategory)
             adoCommand.Parameters.Add(adoParamSubCategory)
             adoDataReader = adoCommand.ExecuteReader
@@ -213,9 +213,9 @@ Public Class frmNewProject
         Dim adoParamProject As OleDbParameter
 
         ' Zeros first, so a task with no matching row still shows a valid duration.
-        txtDays.Text = CStr(0)
-        txtHours.Text = CStr(0)
-        txtMinutes.Text = CStr(0)
+        txtDays.Text = "0"
+        txtHours.Text = "0"
+        txtMinutes.Text = "0"
         Using adoConnection As New OleDbConnection(My.Settings.MaelstromConnectionString)
             adoConnection.Open()
             strSQL = "Select Days, Hours, Minutes, Priority From ProjectTasks Where Project = ? And Category = ? And SubCategory = ? And ProjectTask = ?"
@@ -320,14 +320,14 @@ Public Class frmNewProject
     ''' </summary>
     Private Sub sReorderAfterDelete()
         Dim intCnt As Integer
-        Dim lTaskName As String = ""
-        Dim lTaskOrder As Integer = 0
+        Dim strTaskName As String = ""
+        Dim intTaskIndex As Integer = 0
         Dim cls As cProjects = New cProjects
 
         For intCnt = 1 To lstProjectTasks.Items.Count
-            lTaskOrder = intCnt - 1
-            lTaskName = lstProjectTasks.Items(lTaskOrder).ToString
-            cls.sUpdateProjectTaskOrder(cboProjects.Text, lTaskName, cboCategories.Text, cboSubCategories.Text, intCnt)
+            intTaskIndex = intCnt - 1
+            strTaskName = lstProjectTasks.Items(intTaskIndex).ToString
+            cls.sUpdateProjectTaskOrder(cboProjects.Text, strTaskName, cboCategories.Text, cboSubCategories.Text, intCnt)
         Next intCnt
     End Sub
     ''' <summary>
@@ -369,13 +369,13 @@ Public Class frmNewProject
                 ' Any non-numeric duration becomes 0 so the CInt calls below get a number. CInt
                 ' rounds fractional text, for example "2.5" gives 2.
                 If Not IsNumeric(txtDays.Text) Then
-                    txtDays.Text = CStr(0)
+                    txtDays.Text = "0"
                 End If
                 If Not IsNumeric(txtHours.Text) Then
-                    txtHours.Text = CStr(0)
+                    txtHours.Text = "0"
                 End If
                 If Not IsNumeric(txtMinutes.Text) Then
-                    txtMinutes.Text = CStr(0)
+                    txtMinutes.Text = "0"
                 End If
                 cls = New cProjects
                 If btnNewTasks.Text = "Save Changes" Then
@@ -409,9 +409,9 @@ Public Class frmNewProject
                         If lstProjectTasks.Items.Count > 1 Then btnTaskOrder.Enabled = True
                     End If
                 End If
-                txtDays.Text = CStr(0)
-                txtHours.Text = CStr(0)
-                txtMinutes.Text = CStr(0)
+                txtDays.Text = "0"
+                txtHours.Text = "0"
+                txtMinutes.Text = "0"
                 txtTasks.Text = ""
                 cboTaskPriority.Text = ""
                 txtTasks.Focus()
@@ -472,9 +472,9 @@ Public Class frmNewProject
         dtpProjectStart.Value = Today
         dtpProjectDue.Value = Today
         txtTasks.Text = ""
-        txtDays.Text = CStr(0)
-        txtHours.Text = CStr(0)
-        txtMinutes.Text = CStr(0)
+        txtDays.Text = "0"
+        txtHours.Text = "0"
+        txtMinutes.Text = "0"
         lstProjectTasks.Items.Clear()
         btnTaskOrder.Enabled = False
         btnDelete.Enabled = False
@@ -528,9 +528,9 @@ Public Class frmNewProject
         dtpProjectStart.Value = Today
         dtpProjectDue.Value = Today
         txtTasks.Text = ""
-        txtDays.Text = CStr(0)
-        txtHours.Text = CStr(0)
-        txtMinutes.Text = CStr(0)
+        txtDays.Text = "0"
+        txtHours.Text = "0"
+        txtMinutes.Text = "0"
         lstProjectTasks.Items.Clear()
         btnTaskOrder.Enabled = False
         btnDelete.Enabled = False
@@ -776,9 +776,9 @@ Public Class frmNewProject
             dtpProjectStart.Value = Today
             dtpProjectDue.Value = Today
             txtTasks.Text = ""
-            txtDays.Text = CStr(0)
-            txtHours.Text = CStr(0)
-            txtMinutes.Text = CStr(0)
+            txtDays.Text = "0"
+            txtHours.Text = "0"
+            txtMinutes.Text = "0"
             cboTaskPriority.Text = "Normal"
             lstProjectTasks.Items.Clear()
             btnTaskOrder.Enabled = False
@@ -812,8 +812,8 @@ Public Class frmNewProject
     ''' </summary>
     Private Sub btnTaskOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTaskOrder.Click
         Dim intCnt As Integer
-        Dim lTaskName As String = ""
-        Dim lTaskOrder As Integer = 0
+        Dim strTaskName As String = ""
+        Dim intTaskIndex As Integer = 0
         Dim cls As cProjects = Nothing
 
         If btnTaskOrder.Text = "Sort Tasks" Then
@@ -822,9 +822,9 @@ Public Class frmNewProject
             btnNewTasks.Enabled = False
             btnDelete.Enabled = False
             txtTasks.Text = ""
-            txtDays.Text = CStr(0)
-            txtHours.Text = CStr(0)
-            txtMinutes.Text = CStr(0)
+            txtDays.Text = "0"
+            txtHours.Text = "0"
+            txtMinutes.Text = "0"
             cboTaskPriority.Text = ""
             txtTasks.ReadOnly = True
             txtDays.ReadOnly = True
@@ -848,9 +848,9 @@ Public Class frmNewProject
             ' Writes TaskOrder 1..N from the list as it now stands.
             cls = New cProjects
             For intCnt = 1 To lstProjectTasks.Items.Count
-                lTaskOrder = intCnt - 1
-                lTaskName = lstProjectTasks.Items(lTaskOrder).ToString
-                cls.sUpdateProjectTaskOrder(cboProjects.Text, lTaskName, cboCategories.Text, cboSubCategories.Text, intCnt)
+                intTaskIndex = intCnt - 1
+                strTaskName = lstProjectTasks.Items(intTaskIndex).ToString
+                cls.sUpdateProjectTaskOrder(cboProjects.Text, strTaskName, cboCategories.Text, cboSubCategories.Text, intCnt)
             Next intCnt
             btnTaskOrder.Text = "Sort Tasks"
             btnNewTasks.Enabled = True
