@@ -92,7 +92,7 @@ Public Class frmImportProjectDef
     Private Sub sImportProjectTasks(ByVal pProject As String, ByVal pCategory As String, ByVal pSubCategory As String)
         Using OleDBConn As New OleDbConnection(My.Settings.MaelstromConnectionString)
             OleDBConn.Open()
-            Dim OleDBParam As OleDbParameter
+            Dim OleDBParam2 As OleDbParameter
             ' Only open tasks are copied. They are read in TaskOrder so the new tasks are inserted
             ' in the same sequence.
             Dim strSQL As String = "Select ProjectTask, ProjectID, TaskID, Days, Hours, Minutes, Priority, TaskOrder " & _
@@ -106,16 +106,16 @@ Public Class frmImportProjectDef
             OleDBParam1.OleDbType = OleDbType.WChar
             OleDBParam1.Size = 100
             OleDBParam1.Value = pProject
-            OleDBParam = New OleDbParameter
-            OleDBParam.OleDbType = OleDbType.WChar
-            OleDBParam.Size = 100
-            OleDBParam.Value = pCategory
+            OleDBParam2 = New OleDbParameter
+            OleDBParam2.OleDbType = OleDbType.WChar
+            OleDBParam2.Size = 100
+            OleDBParam2.Value = pCategory
             Dim OleDBParam3 As New OleDbParameter
             OleDBParam3.OleDbType = OleDbType.WChar
             OleDBParam3.Size = 100
             OleDBParam3.Value = pSubCategory
             OleDBCmd.Parameters.Add(OleDBParam1)
-            OleDBCmd.Parameters.Add(OleDBParam)
+            OleDBCmd.Parameters.Add(OleDBParam2)
             OleDBCmd.Parameters.Add(OleDBParam3)
             ' Each helper below opens its own connection, because no other command can run on this
             ' connection while this reader is open.
@@ -129,7 +129,7 @@ Public Class frmImportProjectDef
             Dim intHours As Integer
             Dim intMinutes As Integer
             Dim intTaskOrder As Integer
-            Dim pProjects As New cProjects
+            Dim clsProjects As New cProjects
             Do While OleDBReader.Read()
                 strProjectTask = OleDBReader(0).ToString
                 ' A null in any numeric column becomes an empty string, which CType cannot
@@ -145,7 +145,7 @@ Public Class frmImportProjectDef
                 ' always reset to Idle.
                 intTaskOrder = CType(OleDBReader(7).ToString, Integer)
                 'Adds the project task to the new project
-                pProjects.sInsertNewProjectTask(intNewProjectID, strProject, strProjectTask, strCategory, strSubCategory, _
+                clsProjects.sInsertNewProjectTask(intNewProjectID, strProject, strProjectTask, strCategory, strSubCategory, _
                                                 intDays, intHours, intMinutes, "Idle", strPriority, intTaskOrder)
                 ' The new TaskID is found again by project ID and task name: the row just inserted
                 ' is the newest of that name, so the notes and list items land on it.
@@ -210,11 +210,11 @@ Public Class frmImportProjectDef
             OleDBCmd.Parameters.Add(OleDBParam1)
             OleDBCmd.Parameters.Add(OleDBParam2)
             Dim OleDBReader As OleDbDataReader = OleDBCmd.ExecuteReader()
-            Dim pDiaryItem As String = ""
+            Dim strDiaryItem As String = ""
             Do While OleDBReader.Read()
-                pDiaryItem = OleDBReader(0).ToString
+                strDiaryItem = OleDBReader(0).ToString
                 'Adds the notes
-                Call sInsertProjectTaskDiary(CInt(pNewProjectID), CInt(pNewTaskID), pNewProjectTask, pDiaryItem)
+                Call sInsertProjectTaskDiary(CInt(pNewProjectID), CInt(pNewTaskID), pNewProjectTask, strDiaryItem)
             Loop
             OleDBReader.Close()
         End Using
@@ -273,11 +273,11 @@ Public Class frmImportProjectDef
             OleDBCmd.Parameters.Add(OleDBParam1)
             OleDBCmd.Parameters.Add(OleDBParam2)
             Dim OleDBReader As OleDbDataReader = OleDBCmd.ExecuteReader()
-            Dim pListItem As String = ""
+            Dim strListItem As String = ""
             Do While OleDBReader.Read()
-                pListItem = OleDBReader(0).ToString
+                strListItem = OleDBReader(0).ToString
                 'Adds the list items
-                Call sInsertProjectTaskListItem(CInt(pNewProjectID), CInt(pNewTaskID), pNewProjectTask, pListItem)
+                Call sInsertProjectTaskListItem(CInt(pNewProjectID), CInt(pNewTaskID), pNewProjectTask, strListItem)
             Loop
             OleDBReader.Close()
         End Using
