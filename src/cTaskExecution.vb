@@ -973,11 +973,11 @@ Public Class cTaskExecution
             mParameterStatus.Value = "Incomplete"
             mCommand.Parameters.Add(mParameterStatus)
 
-            Dim mParameterStatus0 As New Data.OleDb.OleDbParameter
-            mParameterStatus0.OleDbType = Data.OleDb.OleDbType.WChar
-            mParameterStatus0.Size = 10
-            mParameterStatus0.Value = "Done"
-            mCommand.Parameters.Add(mParameterStatus0)
+            Dim mParameterStatusDone As New Data.OleDb.OleDbParameter
+            mParameterStatusDone.OleDbType = Data.OleDb.OleDbType.WChar
+            mParameterStatusDone.Size = 10
+            mParameterStatusDone.Value = "Done"
+            mCommand.Parameters.Add(mParameterStatusDone)
 
             Dim mParameterFrequencyDate As New Data.OleDb.OleDbParameter
             mParameterFrequencyDate.OleDbType = Data.OleDb.OleDbType.Date
@@ -1007,11 +1007,11 @@ Public Class cTaskExecution
             mParameterStatus.Value = "Incomplete"
             mCommand.Parameters.Add(mParameterStatus)
 
-            Dim mParameterStatus0 As New Data.OleDb.OleDbParameter
-            mParameterStatus0.OleDbType = Data.OleDb.OleDbType.WChar
-            mParameterStatus0.Size = 10
-            mParameterStatus0.Value = "Done"
-            mCommand.Parameters.Add(mParameterStatus0)
+            Dim mParameterStatusDone As New Data.OleDb.OleDbParameter
+            mParameterStatusDone.OleDbType = Data.OleDb.OleDbType.WChar
+            mParameterStatusDone.Size = 10
+            mParameterStatusDone.Value = "Done"
+            mCommand.Parameters.Add(mParameterStatusDone)
 
             Dim mParameterFrequencyDate As New Data.OleDb.OleDbParameter
             mParameterFrequencyDate.OleDbType = Data.OleDb.OleDbType.Date
