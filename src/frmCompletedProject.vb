@@ -58,9 +58,9 @@ Public Class frmCompletedProject
             If table.Rows.Count > 0 Then
                 ' The empty-list label sits over the grid and is shown only when the project has
                 ' no tasks.
-                lblNoProjectTasks.visible = False
+                lblNoProjectTasks.Visible = False
             Else
-                lblNoProjectTasks.visible = True
+                lblNoProjectTasks.Visible = True
             End If
         End Using
     End Sub
@@ -141,10 +141,10 @@ Public Class frmCompletedProject
             'but only as positional parameters. In other words, the order in which parameters are added to the 
             'OleDbParameterCollection is important and should match the order of the parameters in the query.
             Dim cmd As New OleDbCommand(sql, cn)
-            Dim promptID As New OleDbParameter
-            promptID.OleDbType = OleDbType.Double
-            promptID.Value = pProjectId
-            cmd.Parameters.Add(promptID)
+            Dim paramProjectID As New OleDbParameter
+            paramProjectID.OleDbType = OleDbType.Double
+            paramProjectID.Value = pProjectId
+            cmd.Parameters.Add(paramProjectID)
 
             Dim drParameterDetails As OleDbDataReader = cmd.ExecuteReader()
             While drParameterDetails.Read()

@@ -74,7 +74,7 @@ Public Class frmViewCompletedProject
                 ProjectDataAdapter.SelectCommand.Parameters.AddWithValue("?", parameterValue)
             Next
 
-            ' Create and fill the storedatatable.
+            ' Create and fill the DataTable.
             Dim ProjectDataTable As New DataTable()
             ProjectDataTable.Locale = System.Globalization.CultureInfo.InvariantCulture
             ProjectDataAdapter.Fill(ProjectDataTable)
