@@ -81,9 +81,9 @@ Public Class frmProjectExecution
         If intPauseMinutes > 1 Then strMin = "mins" Else strMin = "min"
         If intPauseSecs > 1 Then strS = "secs" Else strS = "sec"
         ' When hours are 0 the text starts with a space, e.g. " 4 mins 30 secs".
-        If intPauseHours > 0 Then strPauseString = CStr(intPauseHours) & " " & strHr
-        If intPauseMinutes > 0 Then strPauseString += " " & CStr(intPauseMinutes) & " " & strMin
-        If intPauseSecs > 0 Then strPauseString += " " & CStr(intPauseSecs) & " " & strS
+        If intPauseHours > 0 Then strPauseString = intPauseHours & " " & strHr
+        If intPauseMinutes > 0 Then strPauseString += " " & intPauseMinutes & " " & strMin
+        If intPauseSecs > 0 Then strPauseString += " " & intPauseSecs & " " & strS
 
         Return strPauseString
 
@@ -140,10 +140,10 @@ Public Class frmProjectExecution
         If intTotalTimeHours > 1 Then strHr = "hrs" Else strHr = "hr"
         If intTotalTimeMinutes > 1 Then strMin = "mins" Else strMin = "min"
         If intTotalSecs > 1 Then strS = "secs" Else strS = "sec"
-        If intTotalTimeDays > 0 Then strTotalString = CStr(intTotalTimeDays) & " " & strD
-        If intTotalTimeHours > 0 Then strTotalString += " " & CStr(intTotalTimeHours) & " " & strHr
-        If intTotalTimeMinutes > 0 Then strTotalString += " " & CStr(intTotalTimeMinutes) & " " & strMin
-        If intTotalSecs > 0 Then strTotalString += " " & CStr(intTotalSecs) & " " & strS
+        If intTotalTimeDays > 0 Then strTotalString = intTotalTimeDays & " " & strD
+        If intTotalTimeHours > 0 Then strTotalString += " " & intTotalTimeHours & " " & strHr
+        If intTotalTimeMinutes > 0 Then strTotalString += " " & intTotalTimeMinutes & " " & strMin
+        If intTotalSecs > 0 Then strTotalString += " " & intTotalSecs & " " & strS
 
 
         Return strTotalString
@@ -187,9 +187,9 @@ Public Class frmProjectExecution
         If intTaskTimeHours > 1 Then strHr = "hrs" Else strHr = "hr"
         If intTaskTimeMinutes > 1 Then strMin = "mins" Else strMin = "min"
         If intTaskTimeSeconds > 1 Then strS = "secs" Else strS = "sec"
-        If intTaskTimeHours > 0 Then strRuntimeString = CStr(intTaskTimeHours) & " " & strHr
-        If intTaskTimeMinutes > 0 Then strRuntimeString += " " & CStr(intTaskTimeMinutes) & " " & strMin
-        If intTaskTimeSeconds > 0 Then strRuntimeString += " " & CStr(intTaskTimeSeconds) & " " & strS
+        If intTaskTimeHours > 0 Then strRuntimeString = intTaskTimeHours & " " & strHr
+        If intTaskTimeMinutes > 0 Then strRuntimeString += " " & intTaskTimeMinutes & " " & strMin
+        If intTaskTimeSeconds > 0 Then strRuntimeString += " " & intTaskTimeSeconds & " " & strS
 
         Return strRuntimeString
     End Function
