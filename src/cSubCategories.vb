@@ -15,13 +15,13 @@ Public Class cSubCategories
         ' counts as absent.
         sSQLSELECT = "Select SubCategory From SubCategories Where SubCategory = ? And Category = ?"
 
-        Using test As New OleDb.OleDbConnection(My.Settings.MaelstromConnectionString)
+        Using MaelstromConnection As New OleDb.OleDbConnection(My.Settings.MaelstromConnectionString)
 
-            test.Open()
+            MaelstromConnection.Open()
 
-            Dim testCommand As New OleDb.OleDbCommand(sSQLSELECT, test)
+            Dim MaelstromCommand As New OleDb.OleDbCommand(sSQLSELECT, MaelstromConnection)
 
-            Dim testDR As OleDb.OleDbDataReader
+            Dim MaelstromDR As OleDb.OleDbDataReader
 
             Dim paramSubCategory As New OleDb.OleDbParameter
             paramSubCategory.OleDbType = OleDb.OleDbType.WChar
@@ -36,18 +36,18 @@ Public Class cSubCategories
 
             ' Placeholders are positional, so SubCategory must be added before Category to
             ' match the Where clause.
-            testCommand.Parameters.Add(paramSubCategory)
-            testCommand.Parameters.Add(paramCategory)
+            MaelstromCommand.Parameters.Add(paramSubCategory)
+            MaelstromCommand.Parameters.Add(paramCategory)
 
-            testDR = testCommand.ExecuteReader()
+            MaelstromDR = MaelstromCommand.ExecuteReader()
 
-            Do While testDR.Read()
+            Do While MaelstromDR.Read()
 
                 SubCategoryCount = SubCategoryCount + 1
 
             Loop
 
-            testDR.Close()
+            MaelstromDR.Close()
 
         End Using
 
@@ -65,11 +65,11 @@ Public Class cSubCategories
 
         sSQLInsert = "Insert Into SubCategories (SubCategory, Category) Values (?, ?)"
 
-        Using test As New OleDb.OleDbConnection(My.Settings.MaelstromConnectionString)
+        Using MaelstromConnection As New OleDb.OleDbConnection(My.Settings.MaelstromConnectionString)
 
-            test.Open()
+            MaelstromConnection.Open()
 
-            Dim testCommand As New OleDb.OleDbCommand(sSQLInsert, test)
+            Dim MaelstromCommand As New OleDb.OleDbCommand(sSQLInsert, MaelstromConnection)
 
             Dim paramSubCategory As New OleDb.OleDbParameter
             paramSubCategory.OleDbType = OleDb.OleDbType.WChar
@@ -83,11 +83,11 @@ Public Class cSubCategories
 
             ' Added in the column-list order SubCategory, Category, since each ? is bound by
             ' position.
-            testCommand.Parameters.Add(paramSubCategory)
-            testCommand.Parameters.Add(paramCategory)
+            MaelstromCommand.Parameters.Add(paramSubCategory)
+            MaelstromCommand.Parameters.Add(paramCategory)
 
 
-            testCommand.ExecuteNonQuery()
+            MaelstromCommand.ExecuteNonQuery()
 
         End Using
 
